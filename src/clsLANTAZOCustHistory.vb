@@ -133,9 +133,8 @@ Public Class clsLANTAZOCustHistory
             If mobjOrder.LoadSavedOrder(pstrFilename) = False Then
                 Throw New Exception(mobjOrder.mstrError)
             Else
-                If mobjSelItems Is Nothing Then
-                    mobjSelItems = New clsLANTAZOSelItems
-                End If
+                ' A new list each order: LoadItemLines only fills an empty one.
+                mobjSelItems = New clsLANTAZOSelItems
                 mobjSelItems.strCustNum = mobjOrder.mstrCustNumber
                 mobjSelItems.LoadItemLines(mobjOrder.objLines)
             End If

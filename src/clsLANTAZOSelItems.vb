@@ -230,6 +230,7 @@ Public Class clsLANTAZOSelItems
 
             End Try
             Try
+                mdtItems.AcceptChanges()
             Catch ex As Exception
 
             End Try
@@ -670,7 +671,7 @@ Public Class clsLANTAZOSelItems
             Dim intRow As Integer
             msngTotalOrder = 0
             For intRow = 0 To mdtItems.Rows.Count - 1
-                msngTotalOrder += Val(mdtItems.Rows(intRow).Item(enumDTColumns.inteColExtended).ToString)
+                msngTotalOrder += Val(mdtItems.Rows(intRow).Item(enumDTColumns.inteColExtended).ToString.Replace(",", ""))
             Next
             Return msngTotalOrder
         Catch ex As Exception
