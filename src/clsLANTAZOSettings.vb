@@ -85,6 +85,7 @@ Partial Public Class clsLANTAZOSettings
     Public strColDevPort As String = "1"
     Public strPathFileLoadText As String = LocalPath("C:\CALRODOR\DEItems.txt")
     Public strPathFileLoadCSV As String = LocalPath("C:\DAC\DEItems.csv")
+    Public strCS3070Path As String = LocalPath("C:\DAC\CS3070")
 
     'Paths
     Public strInstallPath As String = AppDomain.CurrentDomain.BaseDirectory
@@ -100,13 +101,6 @@ Partial Public Class clsLANTAZOSettings
     Public strCompanySite As String = ""
     Public strDCSite As String = ""
     Public strDCUser As String = ""
-
-    ''' <summary>
-    ''' A Windows path with this system's folder separator.
-    ''' </summary>
-    Private Shared Function LocalPath(ByVal pstrPath As String) As String
-        Return pstrPath.Replace("\"c, Path.DirectorySeparatorChar)
-    End Function
 
 #Region "Second names"
     Public Property blnCALRODORConnect() As Boolean

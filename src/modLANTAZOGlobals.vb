@@ -13,6 +13,7 @@ Public Module modLANTAZOGlobals
     Public objSettings As New clsLANTAZOSettings
     Public objEvents As New clsSELTAVOEvents
     Public blnOrderTypesChanged As Boolean = False
+    Public Const strBatteryMessage As String = "Below 20 percent battery, the open order is saved without asking."
 
     Public Enum eEventID As Integer
         SystemActivityGeneral = 100
@@ -88,4 +89,125 @@ Public Module modLANTAZOGlobals
             Return False
         End Try
     End Function
+
+    ''' <summary>
+    ''' A Windows path with this system's folder separator.
+    ''' </summary>
+    Public Function LocalPath(ByVal pstrPath As String) As String
+        Return pstrPath.Replace("\"c, IO.Path.DirectorySeparatorChar)
+    End Function
+
+#Region "Scanners"
+    ''' <summary>
+    ''' Reads the scans of an Opticon scanner on a serial port. Status 0 data, 1 no device on the
+    ''' port, 2 no data.
+    ''' </summary>
+    Public Function getBarcodes(ByVal pintPort As Integer, ByRef plngStatus As Long) As clsSELTAVOBarcodes
+        Dim objBarcodes As New clsSELTAVOBarcodes
+        Try
+            If Opticon.csp2.Init(pintPort) <> 0 Then
+                plngStatus = 1
+            Else
+                AddBarcodes(objBarcodes, Opticon.csp2.ReadData(), ","c)
+                plngStatus = IIf(objBarcodes.barCodes.Count = 0, 2, 0)
+            End If
+        Catch ex As Exception
+            objSettings.strError = ex.Message
+            plngStatus = -1
+        End Try
+        Return objBarcodes
+    End Function
+
+    ''' <summary>
+    ''' Reads the scans a CS3070 left in BARCODES.TXT of its drive folder; empty when there are none.
+    ''' </summary>
+    Public Function getBarcodes() As clsSELTAVOBarcodes
+        Return getBarcodesViaCSV(objSettings.strCS3070Path, "BARCODES.TXT", 0)
+    End Function
+
+    ''' <summary>
+    ''' A text file of scans: barcode, tab, symbology. Status 0 data, 1 no file, 2 empty.
+    ''' </summary>
+    Public Function getBarcodesViaText(ByVal pstrFolder As String, ByVal pstrFile As String, ByRef plngStatus As Long) As clsSELTAVOBarcodes
+        Return ReadBarcodeFile(pstrFolder, pstrFile, vbTab, plngStatus)
+    End Function
+
+    ''' <summary>
+    ''' A CSV file of scans: barcode, comma, symbology. Status 0 data, 1 no file, 2 empty.
+    ''' </summary>
+    Public Function getBarcodesViaCSV(ByVal pstrFolder As String, ByVal pstrFile As String, ByRef plngStatus As Long) As clsSELTAVOBarcodes
+        Return ReadBarcodeFile(pstrFolder, pstrFile, ","c, plngStatus)
+    End Function
+
+    Private Function ReadBarcodeFile(ByVal pstrFolder As String, ByVal pstrFile As String, ByVal pchrSeparator As Char, ByRef plngStatus As Long) As clsSELTAVOBarcodes
+        Dim objBarcodes As New clsSELTAVOBarcodes
+        Try
+            Dim strPath As String = IO.Path.Combine(LocalPath(pstrFolder), pstrFile)
+            If Not IO.File.Exists(strPath) Then
+                plngStatus = 1
+            Else
+                AddBarcodes(objBarcodes, IO.File.ReadAllLines(strPath), pchrSeparator)
+                plngStatus = IIf(objBarcodes.barCodes.Count = 0, 2, 0)
+            End If
+        Catch ex As Exception
+            objSettings.strError = ex.Message
+            plngStatus = -1
+        End Try
+        Return objBarcodes
+    End Function
+
+    ''' <summary>
+    ''' One scan a line: the barcode, then its symbology ("CODE 39" for Code 39).
+    ''' </summary>
+    Private Sub AddBarcodes(ByVal pobjBarcodes As clsSELTAVOBarcodes, ByVal pstrLines() As String, ByVal pchrSeparator As Char)
+        For Each strLine As String In pstrLines
+            Dim strFields() As String = strLine.Split(pchrSeparator)
+            If strFields(0).Trim.Length = 0 Then Continue For
+            Dim objBarcode As New clsSELTAVOBarCode
+            objBarcode.barCode = strFields(0).Trim
+            If strFields.Length > 1 Then objBarcode.readableSymbology = strFields(1).Trim Else objBarcode.readableSymbology = ""
+            pobjBarcodes.barCodes.Add(objBarcode)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Clears an Opticon scanner's memory: 0 cleared, 1 could not initialise, 2 could not clear.
+    ''' </summary>
+    Public Function clearDevice(ByVal pintPort As Integer) As Long
+        Try
+            If Opticon.csp2.Init(pintPort) <> 0 Then Return 1
+            If Opticon.csp2.ClearData() <> 0 Then Return 2
+            Return 0
+        Catch ex As Exception
+            objSettings.strError = ex.Message
+            Return 2
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Clears a CS3070 by deleting its BARCODES.TXT.
+    ''' </summary>
+    Public Function clearScanner() As Boolean
+        Try
+            IO.File.Delete(IO.Path.Combine(LocalPath(objSettings.strCS3070Path), "BARCODES.TXT"))
+            Return True
+        Catch ex As Exception
+            objSettings.strError = ex.Message
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The battery's charge in percent; 255 when there is no battery or it is unknown.
+    ''' </summary>
+    Public Function CheckBatteryPercent() As Integer
+        Try
+            Dim objPower As PowerStatus = SystemInformation.PowerStatus
+            If objPower.BatteryChargeStatus = BatteryChargeStatus.Unknown Or (objPower.BatteryChargeStatus And BatteryChargeStatus.NoSystemBattery) <> 0 Then Return 255
+            Return CInt(objPower.BatteryLifePercent * 100)
+        Catch ex As Exception
+            Return 255
+        End Try
+    End Function
+#End Region
 End Module
