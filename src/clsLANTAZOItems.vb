@@ -46,6 +46,13 @@ Public Class clsLANTAZOItems
         End Get
     End Property
 
+    ''' <summary>
+    ''' 1-based, as the other lists.
+    ''' </summary>
+    Public Function Item(ByVal pintIndex As Integer) As clsLANTAZOItem
+        Return mcolItems(pintIndex - 1)
+    End Function
+
     Public Function LoadItems() As Boolean
         Try
             Dim intWidths() As Integer = {2, 6, 6, 35, 1, 1, 3, 3, 3, 3, 1, 1, 1, 1}

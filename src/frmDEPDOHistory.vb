@@ -61,7 +61,7 @@ Public Class frmDEPDOHistory
             ' The file name is joined to the configured office path with a backslash. A missing
             ' file throws, and LoadItems returns False.
             Dim MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser( _
-                gobjSettings.strCALRODOROfficePath & "\" & mstrFile)
+                gobjSettings.strCALRODOROfficePath & IO.Path.DirectorySeparatorChar & mstrFile)
             MyReader.TextFieldType = FieldType.Delimited
             MyReader.SetDelimiters(",")
 

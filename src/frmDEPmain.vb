@@ -486,8 +486,8 @@ Public Class frmDEPmain
             strMessage("")
             'Rename the file with an updated test code
             strNewName = "H" & mstrSelOrderFilename.Substring(1, mstrSelOrderFilename.Length - 1)
-            strFromPath = objSettings.strLocalExportPath & "\" & mstrSelOrderFilename
-            strToPath = objSettings.strLocalExportPath & "\" & strNewName
+            strFromPath = objSettings.strLocalExportPath & IO.Path.DirectorySeparatorChar & mstrSelOrderFilename
+            strToPath = objSettings.strLocalExportPath & IO.Path.DirectorySeparatorChar & strNewName
             File.Move(strFromPath, strToPath)
             strMessage("Order placed on hold and will not be exported. ")
             'Reload the grid with the files
@@ -506,8 +506,8 @@ Public Class frmDEPmain
             strMessage("")
             'Rename the file with an updated test code
             strNewName = "X" & mstrSelOrderFilename.Substring(1, mstrSelOrderFilename.Length - 1)
-            strFromPath = objSettings.strLocalExportPath & "\" & mstrSelOrderFilename
-            strToPath = objSettings.strLocalExportPath & "\" & strNewName
+            strFromPath = objSettings.strLocalExportPath & IO.Path.DirectorySeparatorChar & mstrSelOrderFilename
+            strToPath = objSettings.strLocalExportPath & IO.Path.DirectorySeparatorChar & strNewName
             File.Move(strFromPath, strToPath)
             strMessage("Order will be exported during the next transmission. ")
             'Reload the grid with the files
@@ -531,8 +531,8 @@ Public Class frmDEPmain
             ' every field LoadGrid reads after it.
             strNewNo = intNewNo.ToString.PadLeft(6)
             strNewNo = strNewNo.Replace(" ", "0")
-            strFromPath = objSettings.strLocalExportPath & "\" & mstrSelOrderFilename
-            strToPath = objSettings.strLocalExportPath & "\" & mstrSelOrderFilename.Replace(mstrSelOrderNo, strNewNo)
+            strFromPath = objSettings.strLocalExportPath & IO.Path.DirectorySeparatorChar & mstrSelOrderFilename
+            strToPath = objSettings.strLocalExportPath & IO.Path.DirectorySeparatorChar & mstrSelOrderFilename.Replace(mstrSelOrderNo, strNewNo)
 
             ' File.Copy does not overwrite, so an existing target throws here. The copy keeps the
             ' source's status letter.
@@ -569,7 +569,7 @@ Public Class frmDEPmain
         Dim strFilename As String
         Try
             strMessage("")
-            strFilename = objSettings.strLocalExportPath & "\" & mstrSelOrderFilename
+            strFilename = objSettings.strLocalExportPath & IO.Path.DirectorySeparatorChar & mstrSelOrderFilename
             ' The file goes first. If RemoveAt then fails because the stored row is stale or -1,
             ' the file is already deleted and only the error is logged.
             File.Delete(strFilename)

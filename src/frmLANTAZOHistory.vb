@@ -372,10 +372,10 @@ Public Class frmLANTAZOHistory
             ' positions 7-12. The first character is then forced to "H".
             strNewFileName = mstrSelOrderFilename.Replace(mstrSelOrderNo, strNewOrderNo)
             strNewFileName = "H" & strNewFileName.Substring(1, strNewFileName.Length - 1)
-            strSourceFilename = objSettings.strLocalSavePath & "\" & strOldOrderNo
+            strSourceFilename = objSettings.strLocalSavePath & IO.Path.DirectorySeparatorChar & strOldOrderNo
             ' The copy goes to the export folder, not the save folder. LoadGrid reads only the
             ' save folder, so the copy never appears in this grid.
-            strTargetFilename = objSettings.strLocalExportPath & "\" & strNewFileName
+            strTargetFilename = objSettings.strLocalExportPath & IO.Path.DirectorySeparatorChar & strNewFileName
 
             ' File.Copy does not overwrite, so an existing target throws. The last order number is
             ' saved only after a successful copy, so a failed copy does not use up a number.
@@ -401,7 +401,7 @@ Public Class frmLANTAZOHistory
             If SelectOrder() = False Then
                 Throw New Exception(mstrError)
             End If
-            strELFfile = objSettings.strLocalSavePath & "\" & mstrSelOrderFilename
+            strELFfile = objSettings.strLocalSavePath & IO.Path.DirectorySeparatorChar & mstrSelOrderFilename
             ' The file is deleted before the row is removed, so if the delete throws, the row
             ' stays in the grid.
             File.Delete(strELFfile)
@@ -448,7 +448,7 @@ Public Class frmLANTAZOHistory
                 If MsgBox("Are you sure you want to delete ALL orders?  Click OK to delete all orders, cancel to return without deleting.", MsgBoxStyle.OkCancel, "" & gstrAppName & " - Delete ALL Orders?") = MsgBoxResult.Ok Then
                     For intIndex = 0 To dgOrders.Rows.Count - 1
                         mstrSelOrderFilename = dgOrders.Rows(intIndex).Cells(7).Value
-                        strELFfile = objSettings.strLocalSavePath & "\" & mstrSelOrderFilename
+                        strELFfile = objSettings.strLocalSavePath & IO.Path.DirectorySeparatorChar & mstrSelOrderFilename
                         ' Each file's error is recorded and skipped so the remaining files are
                         ' still deleted.
                         Try
@@ -483,7 +483,7 @@ Public Class frmLANTAZOHistory
                 Throw New Exception(mstrError)
             End If
 
-            strELFfile = objSettings.strLocalSavePath & "\" & mstrSelOrderFilename
+            strELFfile = objSettings.strLocalSavePath & IO.Path.DirectorySeparatorChar & mstrSelOrderFilename
             ' The file is deleted before the row is removed, so if the delete throws, the row
             ' stays in the grid.
             File.Delete(strELFfile)
@@ -523,8 +523,8 @@ Public Class frmLANTAZOHistory
             ' positions 7-12. The first character is then forced to "H".
             strNewFileName = mstrSelOrderFilename.Replace(mstrSelOrderNo, strNewOrderNo)
             strNewFileName = "H" & strNewFileName.Substring(1, strNewFileName.Length - 1)
-            strSourceFilename = objSettings.strLocalSavePath & "\" & strOldOrderNo
-            strTargetFilename = objSettings.strLocalExportPath & "\" & strNewFileName
+            strSourceFilename = objSettings.strLocalSavePath & IO.Path.DirectorySeparatorChar & strOldOrderNo
+            strTargetFilename = objSettings.strLocalExportPath & IO.Path.DirectorySeparatorChar & strNewFileName
 
             ' File.Copy does not overwrite, so an existing target throws. The last order number is
             ' saved only after a successful copy, so a failed copy does not use up a number.

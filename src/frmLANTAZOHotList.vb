@@ -79,7 +79,7 @@ Public Class frmLANTAZOHotList
         Dim dt As DataTable
 
         Try
-            tfprHotList = New FileIO.TextFieldParser(gobjSettings.strDACOfficePath & "\HOTLST.CSV")
+            tfprHotList = New FileIO.TextFieldParser(gobjSettings.strDACOfficePath & IO.Path.DirectorySeparatorChar & "HOTLST.CSV")
 
             tfprHotList.TextFieldType = FileIO.FieldType.Delimited
             tfprHotList.SetDelimiters(",")
@@ -189,7 +189,7 @@ Public Class frmLANTAZOHotList
         Dim dt As DataTable
 
         Try
-            tfprHotList = New FileIO.TextFieldParser(gobjSettings.strDACOfficePath & "\HL" & mintSelHotListID.ToString & ".CSV")
+            tfprHotList = New FileIO.TextFieldParser(gobjSettings.strDACOfficePath & IO.Path.DirectorySeparatorChar & "HL" & mintSelHotListID.ToString & ".CSV")
 
             tfprHotList.TextFieldType = FileIO.FieldType.Delimited
             tfprHotList.SetDelimiters(",")

@@ -261,9 +261,9 @@ Partial Public Class frmLANTAZOOrderEdit
             btnPortal.Enabled = pbln
             btnHotList.Enabled = pbln
 
-            ' Scanner buttons follow pbln only for scan type 0. For any other type they stay
-            ' hidden whatever pbln is.
-            If objSettings.intScanType = 0 Then
+            ' Scanner buttons follow pbln for the scan types their handlers load: Opticon 0, text
+            ' file 1, CSV file 2 and CS3070 7. For any other type they stay hidden.
+            If objSettings.intScanType = 0 Or objSettings.intScanType = 1 Or objSettings.intScanType = 2 Or objSettings.intScanType = 7 Then
                 btnScannerDump.Enabled = pbln
                 btnScannerClear.Enabled = pbln
                 btnScannerDump.Visible = True
@@ -662,7 +662,7 @@ Partial Public Class frmLANTAZOOrderEdit
         End Try
     End Sub
 
-    Private Sub btnHistory_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub btnHistory_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnHistory.Click
         Try
             LoadCustomerHistory()
         Catch ex As Exception

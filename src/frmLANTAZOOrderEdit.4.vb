@@ -67,7 +67,7 @@ Partial Public Class frmLANTAZOOrderEdit
                     Case Else
                         ' Other files are opened through the shell with whatever program is
                         ' registered for their type.
-                        System.Diagnostics.Process.Start(objSettings.strCALRODOROfficePath & "\" & FileName)
+                        System.Diagnostics.Process.Start(objSettings.strCALRODOROfficePath & IO.Path.DirectorySeparatorChar & FileName)
                 End Select
 
             Catch winException As System.ComponentModel.Win32Exception
@@ -309,7 +309,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
             ' A missing history file only shows a message. The function still refreshes the grid
             ' and returns True.
-            If File.Exists(gobjSettings.strCALRODOROfficePath & "\" & strFile) = False Then
+            If File.Exists(gobjSettings.strCALRODOROfficePath & IO.Path.DirectorySeparatorChar & strFile) = False Then
                 strMessageBox("Order History has not been generated for this customer.", 0)
             Else
                 Call frmForm.Dialog_Load(mobjItems, mobjSelItems, strFile, cboUnit.SelectedIndex)

@@ -426,8 +426,8 @@ Partial Public Class frmLANTAZOOrderEdit
             End If
 
             'whether or not this order has been saved, delete the file (it could be a temp order still)
-            Dim strFile As String = objSettings.strLocalExportPath & "\" & mstrFilename
-            ' mstrFilename is set only after a save in this form. Before that the path ends in "\"
+            Dim strFile As String = objSettings.strLocalExportPath & IO.Path.DirectorySeparatorChar & mstrFilename
+            ' mstrFilename is set only after a save in this form. Before that the path ends in a separator
             ' and names the folder, and File.Exists returns False for a folder, so nothing is
             ' deleted.
             If File.Exists(strFile) = True Then

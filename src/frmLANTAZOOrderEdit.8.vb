@@ -252,7 +252,7 @@ Partial Public Class frmLANTAZOOrderEdit
     ''' text showing. A Nothing message throws on Trim. pintColor above zero adds the "Error : "
     ''' prefix.
     ''' </summary>
-    Private Sub strMessage(ByVal pstrMessage As String, Optional ByVal pintColor As Integer = 0)
+    Private Sub strMessage(Optional ByVal pstrMessage As String = "", Optional ByVal pintColor As Integer = 0)
         Dim pclrColor As System.Drawing.Color = System.Drawing.Color.Black
         If pintColor > 0 Then
             pclrColor = System.Drawing.Color.Red
