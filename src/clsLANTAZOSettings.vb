@@ -62,6 +62,7 @@ Partial Public Class clsLANTAZOSettings
     Public strDefaultWarehouse As String = "1"
     Public blnAdminMode As Boolean = False
     Public blnSuperAdmin As Boolean = False
+    Public strAdminPassword As String = "admin"
 
     'Program switches
     Public blnDisplayTicker As Boolean = False
@@ -86,6 +87,7 @@ Partial Public Class clsLANTAZOSettings
     Public strPathFileLoadText As String = LocalPath("C:\CALRODOR\DEItems.txt")
     Public strPathFileLoadCSV As String = LocalPath("C:\DAC\DEItems.csv")
     Public strCS3070Path As String = LocalPath("C:\DAC\CS3070")
+    Public strTelxonPath As String = LocalPath("C:\DAC\Telxon")
 
     'Paths
     Public strInstallPath As String = AppDomain.CurrentDomain.BaseDirectory

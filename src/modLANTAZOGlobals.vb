@@ -91,6 +91,19 @@ Public Module modLANTAZOGlobals
     End Function
 
     ''' <summary>
+    ''' The start: a device whose settings were never saved is set up first.
+    ''' </summary>
+    Public Sub Main()
+        Application.EnableVisualStyles()
+        If Microsoft.Win32.Registry.CurrentUser.OpenSubKey(objSettings.strRegistryKey) Is Nothing Then
+            Dim frmSettings As New frmLANTAZOInitialSettings
+            frmSettings.mblnComingFromMain = False
+            frmSettings.ShowDialog()
+        End If
+        Application.Run(New frmDEPmain)
+    End Sub
+
+    ''' <summary>
     ''' A Windows path with this system's folder separator.
     ''' </summary>
     Public Function LocalPath(ByVal pstrPath As String) As String
