@@ -3,12 +3,14 @@
 ''' customer comes back blank.
 ''' </summary>
 Public Class frmLANTAZOCustSearch
+    Inherits frmLANTAZOSearchGrid
     Private mobjCustomers As clsLANTAZOCustomers
     Private mobjChosen As clsLANTAZOCustomer
 
     Public Sub Dialog_Load(ByVal pobjCustomers As clsLANTAZOCustomers, ByRef pobjCustomer As clsLANTAZOCustomer)
         Try
             Dim objControls As New clsSELTAVOControls(Me)
+            Me.Text = "DAC Express - Customer Search"
             mobjCustomers = pobjCustomers
             mobjChosen = New clsLANTAZOCustomer
             LoadGrid()
@@ -19,7 +21,7 @@ Public Class frmLANTAZOCustSearch
         pobjCustomer = mobjChosen
     End Sub
 
-    Private Sub LoadGrid()
+    Protected Overrides Sub LoadGrid()
         Dim dtCustomers As New DataTable
         Dim strSearch As String = txtSearch.Text.Trim.ToUpper
         dtCustomers.Columns.Add("Cust#")
@@ -30,21 +32,11 @@ Public Class frmLANTAZOCustSearch
                 If .mstrCustNumber.Contains(strSearch) Or .mstrCustomer.ToUpper.Contains(strSearch) Then dtCustomers.Rows.Add(.mstrCustNumber, .mstrCustomer, .mstrCity)
             End With
         Next
-        dgCustomers.DataSource = dtCustomers
-        lblMessage.Text = dtCustomers.Rows.Count & " customers. Double-click to choose one."
+        ShowRows(dtCustomers, "customers")
     End Sub
 
-    Private Sub btnSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSearch.Click
-        LoadGrid()
-    End Sub
-
-    Private Sub dgCustomers_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgCustomers.CellDoubleClick
-        If e.RowIndex < 0 Then Exit Sub
-        mobjChosen = mobjCustomers.FindCustomer(dgCustomers.Rows(e.RowIndex).Cells("Cust#").Value)
-        Me.Close()
-    End Sub
-
-    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+    Protected Overrides Sub ChooseRow(ByVal pobjRow As DataGridViewRow)
+        mobjChosen = mobjCustomers.FindCustomer(pobjRow.Cells("Cust#").Value)
         Me.Close()
     End Sub
 End Class

@@ -3,6 +3,7 @@
 ''' of it when it is already there in the default unit.
 ''' </summary>
 Public Class frmLANTAZOItemSearch
+    Inherits frmLANTAZOSearchGrid
     Private mstrError As String = ""
     Private mobjItems As clsLANTAZOItems
     Private mobjSelItems As clsLANTAZOSelItems
@@ -11,6 +12,7 @@ Public Class frmLANTAZOItemSearch
     Public Sub Dialog_Load(ByVal pobjItems As clsLANTAZOItems, ByRef pobjSelItems As clsLANTAZOSelItems, Optional ByVal pstrSearchData As String = "", Optional ByVal pstrDefaultUnit As String = "0")
         Try
             Dim objControls As New clsSELTAVOControls(Me)
+            Me.Text = "DAC Express - Item Search"
             mobjItems = pobjItems
             mobjSelItems = pobjSelItems
             mstrDefaultUnit = pstrDefaultUnit
@@ -23,7 +25,7 @@ Public Class frmLANTAZOItemSearch
         End Try
     End Sub
 
-    Private Sub LoadGrid()
+    Protected Overrides Sub LoadGrid()
         Dim dtItems As New DataTable
         Dim strSearch As String = txtSearch.Text.Trim.ToUpper
         dtItems.Columns.Add("Item#")
@@ -32,18 +34,12 @@ Public Class frmLANTAZOItemSearch
             Dim objItem As clsLANTAZOItem = mobjItems.Item(i)
             If objItem.strItemNum.Contains(strSearch) Or objItem.strItemDesc.ToUpper.Contains(strSearch) Then dtItems.Rows.Add(objItem.strItemNum, objItem.strItemDesc)
         Next
-        dgItems.DataSource = dtItems
-        lblMessage.Text = dtItems.Rows.Count & " items. Double-click to add an item."
+        ShowRows(dtItems, "items")
     End Sub
 
-    Private Sub btnSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSearch.Click
-        LoadGrid()
-    End Sub
-
-    Private Sub dgItems_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgItems.CellDoubleClick
+    Protected Overrides Sub ChooseRow(ByVal pobjRow As DataGridViewRow)
         Try
-            If e.RowIndex < 0 Then Exit Sub
-            Dim objItem As clsLANTAZOItem = mobjItems.FindItem(dgItems.Rows(e.RowIndex).Cells("Item#").Value)
+            Dim objItem As clsLANTAZOItem = mobjItems.FindItem(pobjRow.Cells("Item#").Value)
             Dim objSelItem As clsLANTAZOSelItem = mobjSelItems.FindItemUnit(objItem.strItemNum, mstrDefaultUnit)
             If objSelItem.blnNewItem Then
                 objSelItem.Copy(objItem)
@@ -58,9 +54,5 @@ Public Class frmLANTAZOItemSearch
             mstrError = ex.Message
             lblMessage.Text = "Error : " & mstrError
         End Try
-    End Sub
-
-    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-        Me.Close()
     End Sub
 End Class

@@ -88,7 +88,7 @@ Public Class OrderScreenTests
                                                                    s.txtSearch.Text = "diet"
                                                                    s.btnSearch.PerformClick()
                                                                    strSearch = s.lblMessage.Text
-                                                                   FormDriver.Invoke(s, "dgItems_CellDoubleClick", s.dgItems, New DataGridViewCellEventArgs(0, 0))
+                                                                   FormDriver.Invoke(s, "dgRows_CellDoubleClick", s.dgRows, New DataGridViewCellEventArgs(0, 0))
                                                                    s.btnCancel.PerformClick()
                                                                End Sub)
                               f.btnItemSearch.PerformClick()
@@ -138,7 +138,7 @@ Public Class OrderScreenTests
                               OnShown(Of frmLANTAZOCustSearch)(Sub(s)
                                                                    s.txtSearch.Text = "hill"
                                                                    s.btnSearch.PerformClick()
-                                                                   FormDriver.Invoke(s, "dgCustomers_CellDoubleClick", s.dgCustomers, New DataGridViewCellEventArgs(0, 0))
+                                                                   FormDriver.Invoke(s, "dgRows_CellDoubleClick", s.dgRows, New DataGridViewCellEventArgs(0, 0))
                                                                End Sub)
                               f.btnCustSearch.PerformClick()
                               strCustomer = f.txtCustNo.Text & " " & f.lblAddr1.Text

@@ -1,12 +1,12 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class frmLANTAZOItemSearch
+Partial Class frmLANTAZOSearchGrid
     Inherits System.Windows.Forms.Form
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.txtSearch = New System.Windows.Forms.TextBox
         Me.btnSearch = New System.Windows.Forms.Button
-        Me.dgItems = New System.Windows.Forms.DataGridView
+        Me.dgRows = New System.Windows.Forms.DataGridView
         Me.lblMessage = New System.Windows.Forms.Label
         Me.btnCancel = New System.Windows.Forms.Button
         Me.txtSearch.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.0!)
@@ -16,12 +16,12 @@ Partial Class frmLANTAZOItemSearch
         Me.btnSearch.Location = New System.Drawing.Point(420, 8)
         Me.btnSearch.Size = New System.Drawing.Size(100, 38)
         Me.btnSearch.Text = "&Search"
-        Me.dgItems.AllowUserToAddRows = False
-        Me.dgItems.ReadOnly = True
-        Me.dgItems.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
-        Me.dgItems.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
-        Me.dgItems.Location = New System.Drawing.Point(12, 54)
-        Me.dgItems.Size = New System.Drawing.Size(600, 380)
+        Me.dgRows.AllowUserToAddRows = False
+        Me.dgRows.ReadOnly = True
+        Me.dgRows.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        Me.dgRows.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
+        Me.dgRows.Location = New System.Drawing.Point(12, 54)
+        Me.dgRows.Size = New System.Drawing.Size(600, 380)
         Me.lblMessage.ForeColor = System.Drawing.Color.Red
         Me.lblMessage.Location = New System.Drawing.Point(12, 444)
         Me.lblMessage.Size = New System.Drawing.Size(500, 38)
@@ -31,13 +31,12 @@ Partial Class frmLANTAZOItemSearch
         Me.btnCancel.Text = "E&xit"
         Me.AcceptButton = Me.btnSearch
         Me.ClientSize = New System.Drawing.Size(624, 496)
-        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.txtSearch, Me.btnSearch, Me.dgItems, Me.lblMessage, Me.btnCancel})
-        Me.Name = "frmLANTAZOItemSearch"
-        Me.Text = "DAC Express - Item Search"
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.txtSearch, Me.btnSearch, Me.dgRows, Me.lblMessage, Me.btnCancel})
+        Me.Name = "frmLANTAZOSearchGrid"
     End Sub
     Friend WithEvents txtSearch As System.Windows.Forms.TextBox
     Friend WithEvents btnSearch As System.Windows.Forms.Button
-    Friend WithEvents dgItems As System.Windows.Forms.DataGridView
+    Friend WithEvents dgRows As System.Windows.Forms.DataGridView
     Friend WithEvents lblMessage As System.Windows.Forms.Label
     Friend WithEvents btnCancel As System.Windows.Forms.Button
 End Class
