@@ -100,6 +100,8 @@ Public Class clsLANTAZOOrder
             Next
             mstrOrderItemCnt = objLines.Count.ToString
             mstrOrderPieceCnt = intPieces.ToString
+            ' A copy is made by renaming (main window, history): the name's order number wins.
+            mstrOrderNumber = Mid(pstrFilename, 8, 6)
             mstrFileName = pstrFilename
             Return True
         Catch ex As Exception
