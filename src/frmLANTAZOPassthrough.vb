@@ -6,6 +6,6 @@ Public Class frmLANTAZOPassthrough
 
     Public Sub New()
         MyBase.New("Passthrough", {"blnTestCnnOnStart|Test the connection at start", "blnDisplayTicker|Display the ticker",
-                   "blnWriteToLog|Write to the event log", "blnEnableOrderPrinting|Order printing", "blnScreenRotate|Screen rotation"})
+                   "blnWriteToLog|Show each step of loading an order", "blnEnableOrderPrinting|Order printing", "blnScreenRotate|Screen rotation"})
     End Sub
 End Class

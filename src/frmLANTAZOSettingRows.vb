@@ -25,7 +25,7 @@ Public Class frmLANTAZOSettingRows
             If TypeOf objValue Is Boolean Then
                 ctlValue = New CheckBox With {.Checked = objValue}
             Else
-                ctlValue = New TextBox With {.Text = CStr(objValue), .Width = 420}
+                ctlValue = New TextBox With {.Text = CStr(objValue), .Width = 420, .UseSystemPasswordChar = strPart(0).Contains("Password")}
             End If
             ctlValue.Name = strPart(0)
             tlpRows.Controls.Add(New Label With {.Text = strPart(1), .AutoSize = True})

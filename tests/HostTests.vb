@@ -162,8 +162,8 @@ Public Class HostTests
     Public Sub HostDialogSavesTheSettings()
         Using frmHost As New frmLANTAZOHost
             frmHost.Show()
-            frmHost.Controls("txtPort").Text = "2200"
-            CType(frmHost.Controls("btnSave"), Button).PerformClick()
+            frmHost.tlpRows.Controls("intHostPort").Text = "2200"
+            frmHost.btnSave.PerformClick()
         End Using
         objSettings.intHostPort = 0
         Assert.True(objSettings.LoadModeSettings())
