@@ -76,7 +76,6 @@ Public Class clsLANTAZOOrder
                 If strLine.StartsWith("HD") Then
                     mstrExportStatus = Mid(strLine, 3, 1)
                     mstrCustNumber = Mid(strLine, 4, 6).Trim
-                    mstrOrderNumber = Mid(strLine, 10, 6).Trim
                     mstrOrderType = Mid(strLine, 16, 1)
                     mstrWarehouse = Mid(strLine, 17, 6).Trim
                     mstrRoute = Mid(strLine, 23, 10).Trim
