@@ -337,12 +337,12 @@ Public Class frmDEPmain
                         objRow = Me.dgOrders.Rows.Item(intNo)
                         objRow.Height = 44
                         ' An order's state is carried in its file name. A leading "X" marks it for
-                        ' sending and shows as "true" in the Select column. Any other first
-                        ' letter, such as the "H" from HoldOrder, shows as "false".
+                        ' sending and shows ticked (True) in the Select column. Any other first
+                        ' letter, such as the "H" from HoldOrder, shows unticked.
                         If FileInfo.Name.Substring(0, 1) = "X" Then
-                            objRow.Cells(enumGridColumns.inteColSelect).Value = "true"
+                            objRow.Cells(enumGridColumns.inteColSelect).Value = True
                         Else
-                            objRow.Cells(enumGridColumns.inteColSelect).Value = "false"
+                            objRow.Cells(enumGridColumns.inteColSelect).Value = False
                         End If
 
                         ' Names are read by fixed position: 0 status, 1-6 customer, 7-12 sequence,

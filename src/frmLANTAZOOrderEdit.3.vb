@@ -91,9 +91,24 @@ Partial Public Class frmLANTAZOOrderEdit
         End Try
     End Sub
 
+    ' Set when the pad closes: the focus that the form's activation then gives back to this box
+    ' (Mono) does not open the pad again.
+    Private mblnPadClosed As Boolean = False
+
     Private Sub txtCustNo_GotFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtCustNo.GotFocus
+        If mblnPadClosed Then
+            mblnPadClosed = False
+            Exit Sub
+        End If
         txtCustNo.SelectAll()
         Load10Key("Cust")
+        mblnPadClosed = True
+        ' Mono leaves this box the mouse of the click that opened the pad.
+        BeginInvoke(New MethodInvoker(Sub() txtCustNo.Capture = False))
+    End Sub
+
+    Private Sub txtCustNo_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCustNo.LostFocus, Me.Activated
+        mblnPadClosed = False
     End Sub
 
     Private Sub txtCustNo_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles txtCustNo.KeyDown

@@ -255,19 +255,20 @@ End_Sub:
             ' reset and total-tab load below still run.
             Try
                 If Not chkShowAllCol.Checked Then
-                    dgLines.Columns("Line").Width = 0
+                    ' Hidden columns get the least width a column takes (Mono refuses less).
+                    dgLines.Columns("Line").Width = dgLines.Columns("Line").MinimumWidth
                     dgLines.Columns("Line").Visible = False
 
 
                     ' Whse is hidden in both branches while columns are collapsed. Only the
                     ' show-all branch can make it visible.
                     If objSettings.blnMultipleWarehouse Then
-                        dgLines.Columns("Whse").Width = 0
+                        dgLines.Columns("Whse").Width = dgLines.Columns("Whse").MinimumWidth
                         dgLines.Columns("Whse").Visible = False
                     Else : dgLines.Columns("Whse").Visible = False
                     End If
                     dgLines.Columns("Item#").Width = 60
-                    dgLines.Columns("Unit").Width = 0
+                    dgLines.Columns("Unit").Width = dgLines.Columns("Unit").MinimumWidth
                     dgLines.Columns("Unit").Visible = False
 
                     dgLines.Columns("Qty").Width = 40
@@ -292,7 +293,7 @@ End_Sub:
                             dgLines.Columns("CR").Width = 40
                         Else
                             dgLines.Columns("CR").Visible = False
-                            dgLines.Columns("CR").Width = 0
+                            dgLines.Columns("CR").Width = dgLines.Columns("CR").MinimumWidth
                         End If
                     Else : dgLines.Columns("CR").Visible = False
                     End If
@@ -326,7 +327,7 @@ End_Sub:
                             dgLines.Columns("CR").Width = 40
                         Else
                             dgLines.Columns("CR").Visible = False
-                            dgLines.Columns("CR").Width = 0
+                            dgLines.Columns("CR").Width = dgLines.Columns("CR").MinimumWidth
                         End If
                     Else : dgLines.Columns("CR").Visible = False
                     End If

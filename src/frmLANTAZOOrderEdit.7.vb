@@ -214,6 +214,8 @@ Partial Public Class frmLANTAZOOrderEdit
 
             PerformSave()
 
+            ' Mono validates every box as the form closes; what that sets does not count as a change.
+            mblnLoading = True
             Me.Close()
 
         Catch ex As Exception
@@ -398,10 +400,12 @@ Partial Public Class frmLANTAZOOrderEdit
                 If MsgBox("Are you sure you want to exit without saving?  Click OK to exit without saving the order, cancel to return to the order.", MsgBoxStyle.OkCancel, gstrAppName & " - Discard Changes?") = vbOK Then
 
                     mblnChanged = False
+                    mblnLoading = True
 
                     Close()
                 End If
             Else
+                mblnLoading = True
                 Close()
             End If
 
@@ -435,6 +439,7 @@ Partial Public Class frmLANTAZOOrderEdit
             End If
 
             mblnChanged = False
+            mblnLoading = True
 
             Me.Close()
 

@@ -114,8 +114,9 @@ Public Class MainWindowTests
                     f.DeleteToolStripMenuItem.PerformClick()
                     strLog.Add(Rows(f))
                 End Sub)
-        Assert.Equal({"falseH000123000001O00000000.ORD", "trueX000123000001O00000000.ORD", "falseH000123000001O00000000.ORD",
-                      "falseH000123000002O00000000.ORD falseH000123000001O00000000.ORD", "falseH000123000002O00000000.ORD"}, strLog)
+        ' The Select cell holds a Boolean, which a check box cell draws ticked (True) or not.
+        Assert.Equal({"FalseH000123000001O00000000.ORD", "TrueX000123000001O00000000.ORD", "FalseH000123000001O00000000.ORD",
+                      "FalseH000123000002O00000000.ORD FalseH000123000001O00000000.ORD", "FalseH000123000002O00000000.ORD"}, strLog)
         Assert.Equal("000123 000002", strEdit)
         Assert.Equal({"H000123000002O00000000.ORD"}, Files(objSettings.strLocalExportPath))
         Dim objOrder As New clsLANTAZOOrder
@@ -219,7 +220,7 @@ Public Class MainWindowTests
         Assert.Equal(1, intLines)
         Assert.Equal({"S000124000012O00100003.ORD"}, strLeft)
         Assert.Contains("Copied order 000012 to 000001", strMessages)
-        Assert.Equal("falseH000124000001O00100003.ORD", strGrid)
+        Assert.Equal("FalseH000124000001O00100003.ORD", strGrid)
         Assert.Equal(1, Fresh().intLastOrderNumber)
     End Sub
 
@@ -314,7 +315,7 @@ Public Class MainWindowTests
         Assert.Equal(clsLANTAZOSettings.enumDeviceConnect.TELXON, Fresh().intScanType)
         Assert.Equal(strTelxon, Fresh().strTelxonPath)
         Assert.Equal("1 orders in " & strTelxon, strListed)
-        Assert.Equal("trueHILLTOP DELIX000125000031O00100002.ORD", strGrid)
+        Assert.Equal("TrueHILLTOP DELIX000125000031O00100002.ORD", strGrid)
         Assert.Empty(Files(strTelxon))
     End Sub
 End Class

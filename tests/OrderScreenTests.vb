@@ -71,6 +71,15 @@ Public Class OrderScreenTests
         Return String.Join(";", f.dgLines.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("Item#").Value.ToString.Trim & "/" & r.Cells("Unit").Value.ToString & "x" & r.Cells("Qty").Value.ToString).OrderBy(Function(s) s))
     End Function
 
+    ''' <summary>
+    ''' Clicks the 10-key pad's buttons: a digit, or E for Enter.
+    ''' </summary>
+    Private Sub Press(ByVal k As frmLANTAZO10key, ByVal pstrKeys As String)
+        For Each chrKey As Char In pstrKeys
+            CType(k.Controls.Find(If(chrKey = "E"c, "btnEnter", "btn" & chrKey), True)(0), Button).PerformClick()
+        Next
+    End Sub
+
     Private Function ExportFiles() As String
         Return String.Join(",", Directory.GetFiles(objSettings.strLocalExportPath).Select(Function(s) Path.GetFileName(s)).OrderBy(Function(s) s))
     End Function
@@ -229,18 +238,13 @@ Public Class OrderScreenTests
         FormDriver.Answer("No")
         OpenOrder("", "", Sub(f)
                               OnShown(Of frmLANTAZO10key)(Sub(k)
-                                                              Dim objPress = Sub(pstrKeys As String)
-                                                                                 For Each chrKey As Char In pstrKeys
-                                                                                     CType(k.Controls.Find(If(chrKey = "E"c, "btnEnter", "btn" & chrKey), True)(0), Button).PerformClick()
-                                                                                 Next
-                                                                             End Sub
-                                                              objPress("999E")
+                                                              Press(k, "999E")
                                                               strUnknown = k.strField & " " & k.lblItem.Text
-                                                              objPress("123E")
+                                                              Press(k, "123E")
                                                               strCustomer = k.strField & " " & f.txtCustNo.Text
-                                                              objPress("42EE")
+                                                              Press(k, "42EE")
                                                               strEmptyQty = k.strField & " " & Lines(f)
-                                                              objPress("42E3E")
+                                                              Press(k, "42E3E")
                                                               strAdded = Lines(f)
                                                               k.Close()
                                                           End Sub)
@@ -255,6 +259,71 @@ Public Class OrderScreenTests
         Assert.Equal("Item ", strEmptyQty)
         Assert.Equal("000042/0x3", strAdded)
         Assert.True(blnOrderOn)
+    End Sub
+
+    <Fact>
+    Public Sub PadClosedAfterACustomerStaysClosedAndTheOrderSaves()
+        Dim intReopened As Integer = 0, tmrPads As New Timer With {.Interval = 100}
+        AddHandler tmrPads.Tick, Sub()
+                                     For Each k As frmLANTAZO10key In Application.OpenForms.OfType(Of frmLANTAZO10key).Where(Function(p) p.Visible).ToList
+                                         intReopened += 1
+                                         k.Close()
+                                     Next
+                                 End Sub
+        FormDriver.Answer("No")
+        OpenOrder("", "", Sub(f)
+                              OnShown(Of frmLANTAZO10key)(Sub(k)
+                                                              Press(k, "123E42E3E")
+                                                              k.Close()
+                                                          End Sub)
+                              ' A click on the customer box opens the pad.
+                              FormDriver.Invoke(f.txtCustNo, "WndProc", Message.Create(f.txtCustNo.Handle, &H201, New IntPtr(1), IntPtr.Zero))
+                              ' The window manager activates the order screen again once the pad has closed.
+                              tmrPads.Start()
+                              FormDriver.Invoke(f, "WndProc", Message.Create(f.Handle, &H6, New IntPtr(1), IntPtr.Zero))
+                              Dim dteUntil As Date = Now.AddSeconds(1)
+                              Do While Now < dteUntil
+                                  Application.DoEvents()
+                              Loop
+                              tmrPads.Stop()
+                              f.btnSave.PerformClick()
+                          End Sub)
+        Assert.Equal(0, intReopened)
+        Assert.Equal("X000123000001O00100003.ORD", ExportFiles())
+    End Sub
+
+    <Fact>
+    Public Sub SaveAndDeleteCloseWithoutAskingAgain()
+        FormDriver.Answer("Yes")
+        OpenOrder("", "", Sub(f)
+                              TypeCustomer(f, "123")
+                              TypeLine(f, "42", "3")
+                              f.btnSave.PerformClick()
+                          End Sub)
+        Assert.Empty(strMessages)
+        Dim strFile As String = ExportFiles()
+        Assert.Equal("X000123000001O00100003.ORD", strFile)
+        FormDriver.Answer("OK")
+        OpenOrder("000001", strFile, Sub(f) f.btnDelete.PerformClick())
+        Assert.Equal({"Are you sure you want to delete this order?  Click OK to delete the order, cancel to return to the order."}, strMessages)
+        Assert.Equal("", ExportFiles())
+    End Sub
+
+    <Fact>
+    Public Sub ShowAllColumnsShowsAndHidesTheColumns()
+        Dim strHidden As String = "", strShown As String = ""
+        FormDriver.Answer("No")
+        OpenOrder("", "", Sub(f)
+                              TypeCustomer(f, "123")
+                              TypeLine(f, "42", "3")
+                              Dim Visible = Function() String.Join(",", {"Line", "Unit", "Price", "UP"}.Select(Function(c) f.dgLines.Columns(c).Visible))
+                              strHidden = Visible()
+                              f.chkShowAllCol.Checked = True
+                              strShown = Visible()
+                              f.Close()
+                          End Sub)
+        Assert.Equal("False,False,False,False", strHidden)
+        Assert.Equal("True,True,True,True", strShown)
     End Sub
 
     <Fact>
