@@ -317,4 +317,17 @@ Public Class MainWindowTests
         Assert.Equal("trueHILLTOP DELIX000125000031O00100002.ORD", strGrid)
         Assert.Empty(Files(strTelxon))
     End Sub
+
+    <Fact>
+    Public Sub GettingStartedFindsItsHelpFile()
+        Dim strLog As String = ""
+        FormDriver.Answer("OK")
+        RunMain(Sub(f)
+                    f.rtbNotes.Text = ""
+                    f.GettingStartedToolStripMenuItem.PerformClick()
+                    strLog = f.rtbNotes.Text
+                End Sub)
+        ' The path keeps its backslash, which MONO_IOMAP=all maps; Mono then cannot start a PDF viewer.
+        Assert.DoesNotContain("Help file has not been installed.", strLog)
+    End Sub
 End Class

@@ -23,6 +23,9 @@ Public Module TestHost
         objSettings = New clsLANTAZOSettings
         With objSettings
             .strRegistryKey = strTestKey
+            ' Under the test host the base folder lacks the separator at its end that the program's
+            ' has, and the help and sound paths are joined to it without one.
+            .strInstallPath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar
             .strLocalExportPath = Path.Combine(strRoot, "Export")
             .strLocalSavePath = Path.Combine(strRoot, "Saved")
             .strLocalImportPath = Path.Combine(strRoot, "Import")
