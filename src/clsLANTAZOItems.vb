@@ -90,8 +90,11 @@ Public Class clsLANTAZOItems
         End Try
     End Function
 
+    ''' <summary>
+    ''' An item of the order's warehouse (the default warehouse).
+    ''' </summary>
     Public Function FindItem(ByVal pstrItemNo As String) As clsLANTAZOItem
-        Return FindWhseItem("", pstrItemNo)
+        Return FindWhseItem(objSettings.strDefaultWarehouse, pstrItemNo)
     End Function
 
     ''' <summary>

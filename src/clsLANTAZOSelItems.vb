@@ -854,11 +854,9 @@ Public Class clsLANTAZOSelItems
             '-- goes to Price file
             Dim objPriceLine As New clsLANTAZOPriceLine
             objPriceLine = gobjSettings.objPrice.FindItem(pstrCustItem)
-            ' An explicit unit 1 returns the retail figure. The standard-sell fallback for unit 1
-            ' returns the unit-1 price instead.
             Select Case Val(pstrUnit)
                 Case 1
-                    Return objPriceLine.sngU1Retail
+                    Return objPriceLine.sngU1Price
                 Case 2
                     Return objPriceLine.sngU2Price
                 Case 3

@@ -32,7 +32,8 @@ Public Class frmLANTAZOItemSearch
         dtItems.Columns.Add("Item")
         For i As Integer = 1 To mobjItems.intCount
             Dim objItem As clsLANTAZOItem = mobjItems.Item(i)
-            If objItem.strItemNum.Contains(strSearch) Or objItem.strItemDesc.ToUpper.Contains(strSearch) Then dtItems.Rows.Add(objItem.strItemNum, objItem.strItemDesc)
+            ' Only the items that the order's warehouse holds (those FindItem finds).
+            If (objItem.strItemNum.Contains(strSearch) Or objItem.strItemDesc.ToUpper.Contains(strSearch)) And mobjItems.FindItem(objItem.strItemNum) Is objItem Then dtItems.Rows.Add(objItem.strItemNum, objItem.strItemDesc)
         Next
         ShowRows(dtItems, "items")
     End Sub

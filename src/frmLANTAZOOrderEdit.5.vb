@@ -650,10 +650,9 @@ End_Sub:
         Dim strFileName, strPath As String
         Try
             lngStatus = -1
-            ' This reads a fixed path. ClearDataViaText deletes objSettings.strPathFileLoadText,
-            ' so clear and load act on the same file only when that setting names this path.
-            strPath = "C:\CALRODOR"
-            strFileName = "DEItems.txt"
+            ' The file that ClearDataViaText deletes.
+            strPath = IO.Path.GetDirectoryName(objSettings.strPathFileLoadText)
+            strFileName = IO.Path.GetFileName(objSettings.strPathFileLoadText)
 
             strMessage()
             mclsBarCodes = getBarcodesViaText(strPath, strFileName, lngStatus)

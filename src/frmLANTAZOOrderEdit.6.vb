@@ -9,8 +9,8 @@ Partial Public Class frmLANTAZOOrderEdit
         Try
             lngRtnCode = -1
 
-            strFolder = "C:\DAC"
-            strFile = "DEItems.csv"
+            strFolder = IO.Path.GetDirectoryName(objSettings.strPathFileLoadCSV)
+            strFile = IO.Path.GetFileName(objSettings.strPathFileLoadCSV)
 
             strMessage("", 0)
 

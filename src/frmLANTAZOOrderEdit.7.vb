@@ -247,10 +247,12 @@ Partial Public Class frmLANTAZOOrderEdit
             mobjOrder.mstrCustNumber = txtCustNo.Text
             mobjOrder.mstrOrderNumber = txtRemoteOrderNo.Text
             mobjOrder.mstrOrderType = cboOrderType.Text
+            mobjOrder.mstrWarehouse = cboWarehouse.Text
             If mobjOrder.mstrOrderType = "Credit" Then
-                ' A credit route is "CR" plus the first character of the reason text. An empty
-                ' reason makes Substring throw, and the catch reports it before SaveOrder runs.
-                mobjOrder.mstrRoute = "CR" & cboDefReason.Text.Substring(0, 1)
+                ' A credit route is "CR" plus the first character of the reason, then the reason
+                ' text. An empty reason makes Substring throw, and the catch reports it before
+                ' SaveOrder runs.
+                mobjOrder.mstrRoute = "CR" & cboDefReason.Text.Substring(0, 1) & txtRoute.Text
             Else
                 mobjOrder.mstrRoute = txtRoute.Text
             End If
@@ -338,8 +340,9 @@ Partial Public Class frmLANTAZOOrderEdit
             mobjOrder.mstrCustNumber = txtCustNo.Text
             mobjOrder.mstrOrderNumber = txtRemoteOrderNo.Text
             mobjOrder.mstrOrderType = cboOrderType.Text
+            mobjOrder.mstrWarehouse = cboWarehouse.Text
             If mobjOrder.mstrOrderType = "Credit" Then
-                mobjOrder.mstrRoute = "CR" & cboDefReason.Text.Substring(0, 1)
+                mobjOrder.mstrRoute = "CR" & cboDefReason.Text.Substring(0, 1) & txtRoute.Text
             Else
                 mobjOrder.mstrRoute = txtRoute.Text
             End If
@@ -725,28 +728,18 @@ Partial Public Class frmLANTAZOOrderEdit
 
             For Each objLine In pdgLines.Rows
 
+                ' The columns stand at fixed x positions, so a full page goes on on a new page.
                 If sngY > objSettings.objPDF.sngPageHeightAdj Then
+                    intPage = intPage + 1
+                    objSettings.objPDFData.NewPage()
 
-                    'if on first column, move to second column at same sngY, which should be near the top
-                    If sngX < 300 Then
-                        sngY = sngSavePageY
-                        sngX = 300
+                    sngX = objSettings.objPDF.sngPageLeftMargin
+                    sngY = objSettings.objPDF.sngPageTopMargin
 
-                        sngY = sngY + 17
+                    PrintHeader(intPage, sngX, sngY)
+                    sngY = sngSavePageY
 
-                    Else
-                        intPage = intPage + 1
-                        objSettings.objPDFData.NewPage()
-
-                        sngX = objSettings.objPDF.sngPageLeftMargin
-                        sngY = objSettings.objPDF.sngPageTopMargin
-
-                        PrintHeader(intPage, sngX, sngY)
-                        sngY = sngSavePageY
-
-                        sngY = sngY + 17
-                    End If
-
+                    sngY = sngY + 17
                 End If
 
 

@@ -161,6 +161,9 @@ Public Class DataLayerTests
         Assert.Equal("CS", objSelItems.dtItems.Rows(0)("UM"))
         Assert.Equal("1,250.00", objSelItems.dtItems.Rows(0)("Extended"))
         Assert.Equal(1261.0!, objSelItems.sngTotalOrder)
+        ' Unit 1 at the unit-1 price of PRICE.CSV (11.00), not its retail column (14.00).
+        objSelItems.Add(objSettings.objItems.FindItem("43"), "1", "1")
+        Assert.Equal(11.0!, CSng(objSelItems.dtItems.Rows(2)("UP")))
     End Sub
 
     <Fact>

@@ -207,6 +207,7 @@ Public Class OrderScreenTests
                                   f.cboOrderType.SelectedItem = strType
                                   If strType = "Credit" Then
                                       f.cboDefReason.SelectedItem = "Short"
+                                      f.txtRoute.Text = "DMG"
                                   Else
                                       f.dtpShipDate.Value = dteShip
                                       f.txtMessage.Text = "RUSH"
@@ -218,17 +219,20 @@ Public Class OrderScreenTests
         Dim strFiles() As String = ExportFiles().Split(","c)
         Assert.Equal({"X000124000001C00100002.ORD", "X000124000002P00100002.ORD"}, strFiles)
 
-        Dim strCredit As String = "", strPrebook As String = ""
+        Dim strCredit As String = "", strPrebook As String = "", objCredit As New clsLANTAZOOrder
+        ' The order's warehouse is in its file.
+        objCredit.LoadOrder(strFiles(0))
+        Assert.Equal("1", objCredit.mstrWarehouse)
         FormDriver.Answer("No")
         OpenOrder("000001", strFiles(0), Sub(f)
-                                             strCredit = f.cboOrderType.Text & " " & f.cboDefReason.Text & " " & Lines(f)
+                                             strCredit = f.cboOrderType.Text & " " & f.cboDefReason.Text & " " & f.txtRoute.Text & " " & Lines(f)
                                              f.Close()
                                          End Sub)
         OpenOrder("000002", strFiles(1), Sub(f)
                                              strPrebook = f.cboOrderType.Text & " " & f.txtRoute.Text & " " & f.dtpShipDate.Value.ToString("d") & " " & f.txtMessage.Text & " " & Lines(f)
                                              f.Close()
                                          End Sub)
-        Assert.Equal("Credit Short 000042/0x2", strCredit)
+        Assert.Equal("Credit Short DMG 000042/0x2", strCredit)
         Assert.Equal("Pre-book " & dteShip.ToString("MMddyy") & " " & dteShip.ToString("d") & " RUSH 000042/0x2", strPrebook)
     End Sub
 
@@ -324,6 +328,87 @@ Public Class OrderScreenTests
                           End Sub)
         Assert.Equal("False,False,False,False", strHidden)
         Assert.Equal("True,True,True,True", strShown)
+    End Sub
+
+    <Fact>
+    Public Sub ItemOfAnotherWarehouseIsNotOnFileForTheOrder()
+        Dim strSearch As String = "", blnNoLine As Boolean
+        FormDriver.Answer("No")
+        OpenOrder("", "", Sub(f)
+                              TypeCustomer(f, "123")
+                              f.txtItemNo.Text = "44"
+                              FormDriver.Invoke(f, "txtItemNo_Validated", f.txtItemNo, EventArgs.Empty)
+                              OnShown(Of frmLANTAZOItemSearch)(Sub(s)
+                                                                   s.txtSearch.Text = "lemon"
+                                                                   s.btnSearch.PerformClick()
+                                                                   strSearch = s.lblMessage.Text
+                                                                   s.btnCancel.PerformClick()
+                                                               End Sub)
+                              f.btnItemSearch.PerformClick()
+                              blnNoLine = f.dgLines.Rows.Count = 0
+                              f.Close()
+                          End Sub)
+        Assert.Contains("Item not on file, Add anyway?", strMessages)
+        Assert.StartsWith("0 items.", strSearch)
+        Assert.True(blnNoLine)
+    End Sub
+
+    <Fact>
+    Public Sub ScansLoadFromTheFilesThatTheSettingsName()
+        Dim strLines As String = ""
+        objSettings.intScanType = 1
+        objSettings.strPathFileLoadText = Path.Combine(mstrRoot, "Scans", "SCANS.TXT")
+        objSettings.strPathFileLoadCSV = Path.Combine(mstrRoot, "Scans", "SCANS.CSV")
+        Directory.CreateDirectory(Path.Combine(mstrRoot, "Scans"))
+        File.WriteAllLines(objSettings.strPathFileLoadText, {"000043" & vbTab & "CODE 39"})
+        ' 000044 is not in the order's warehouse: a new item.
+        File.WriteAllLines(objSettings.strPathFileLoadCSV, {"000044,CODE 39"})
+        FormDriver.Answer("No")
+        OpenOrder("", "", Sub(f)
+                              TypeCustomer(f, "123")
+                              f.btnScannerDump.PerformClick()
+                              objSettings.intScanType = 2
+                              f.btnScannerDump.PerformClick()
+                              strLines = Lines(f) & " " & String.Join(",", f.dgLines.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("Item").Value).OrderBy(Function(d) d))
+                              f.Close()
+                          End Sub)
+        Assert.Equal("000043/0x1;000044/0x1 DIET COLA 12OZ CANS,New Item Not in Item File", strLines)
+    End Sub
+
+    <Fact>
+    Public Sub SixtyLineReceiptGoesOnOnASecondPage()
+        objSettings.blnEnableOrderPrinting = True
+        FormDriver.Answer("Yes")
+        OpenOrder("", "", Sub(f)
+                              TypeCustomer(f, "123")
+                              For intItem As Integer = 100 To 159
+                                  TypeLine(f, intItem.ToString, "1")
+                              Next
+                              f.TabControl1.SelectedTab = f.TabPage2
+                              f.btnPrint.PerformClick()
+                              f.Close()
+                          End Sub)
+        Dim intRows As Integer = 0
+        Using objPDF = PdfReader.Open(objSettings.strPDFOrder, PdfDocumentOpenMode.Import)
+            Assert.Equal(2, objPDF.PageCount)
+            For Each objPage As PdfSharpCore.Pdf.PdfPage In objPDF.Pages
+                ' Each row's item number, at its own place on the page.
+                Dim strPlaces As New List(Of String), dblX, dblY As Double
+                For Each objOp As COperator In ContentReader.ReadContent(objPage).OfType(Of COperator)
+                    Select Case objOp.OpCode.Name
+                        Case "BT"
+                            dblX = 0 : dblY = 0
+                        Case "Td"
+                            dblX += Val(objOp.Operands(0).ToString) : dblY += Val(objOp.Operands(1).ToString)
+                        Case "Tj"
+                            If Val(CType(objOp.Operands(0), CString).Value) >= 100 Then strPlaces.Add(Math.Round(dblX) & "," & Math.Round(dblY))
+                    End Select
+                Next
+                Assert.Equal(strPlaces.Count, strPlaces.Distinct.Count)
+                intRows += strPlaces.Count
+            Next
+        End Using
+        Assert.Equal(60, intRows)
     End Sub
 
     <Fact>
