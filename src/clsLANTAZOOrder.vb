@@ -99,7 +99,7 @@ Public Class clsLANTAZOOrder
             Next
             mstrOrderItemCnt = objLines.Count.ToString
             mstrOrderPieceCnt = intPieces.ToString
-            ' A copy is made by renaming (main window, history): the name's order number wins.
+            ' Read from the name, as the grids read it; a copy's header holds the same number.
             mstrOrderNumber = Mid(pstrFilename, 8, 6)
             mstrFileName = pstrFilename
             Return True

@@ -535,8 +535,9 @@ Public Class frmDEPmain
             strToPath = objSettings.strLocalExportPath & IO.Path.DirectorySeparatorChar & mstrSelOrderFilename.Replace(mstrSelOrderNo, strNewNo)
 
             ' File.Copy does not overwrite, so an existing target throws here. The copy keeps the
-            ' source's status letter.
+            ' source's status letter; its header then takes the new number, as its name does.
             File.Copy(strFromPath, strToPath)
+            File.WriteAllText(strToPath, File.ReadAllText(strToPath).Remove(9, 6).Insert(9, strNewNo))
             strMessage("Copied order " & mstrSelOrderNo & " to " & strNewNo)
             'Reload the grid with the files
             LoadGrid()

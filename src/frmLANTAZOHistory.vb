@@ -380,6 +380,8 @@ Public Class frmLANTAZOHistory
             ' File.Copy does not overwrite, so an existing target throws. The last order number is
             ' saved only after a successful copy, so a failed copy does not use up a number.
             File.Copy(strSourceFilename, strTargetFilename)
+            ' The copy's header takes the new number too, as its name does.
+            File.WriteAllText(strTargetFilename, File.ReadAllText(strTargetFilename).Remove(9, 6).Insert(9, strNewOrderNo))
             strMessageBox("Copied order " & mstrSelOrderNo & " to " & strNewOrderNo)
             LoadGrid()
 
@@ -529,6 +531,8 @@ Public Class frmLANTAZOHistory
             ' File.Copy does not overwrite, so an existing target throws. The last order number is
             ' saved only after a successful copy, so a failed copy does not use up a number.
             File.Copy(strSourceFilename, strTargetFilename)
+            ' The copy's header takes the new number too, as its name does.
+            File.WriteAllText(strTargetFilename, File.ReadAllText(strTargetFilename).Remove(9, 6).Insert(9, strNewOrderNo))
             strMessageBox("Copied order " & mstrSelOrderNo & " to " & strNewOrderNo)
             LoadGrid()
 

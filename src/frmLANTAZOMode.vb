@@ -229,9 +229,8 @@ Public Class frmLANTAZOMode
 
     Private Sub cboMode_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboMode.SelectedIndexChanged
         Try
-            ' Mode, customer and salesman edits go into objSettings at once. Cancel only returns
-            ' to view mode without reloading, so the in-memory values keep the edit until LoadUI
-            ' runs again.
+            ' Mode, customer and salesman edits go into objSettings at once. Cancel runs LoadUI,
+            ' which brings back the saved values.
             mblnModeChanged = True
             objSettings.intModeIndex = cboMode.SelectedIndex
         Catch ex As Exception
@@ -502,7 +501,7 @@ Public Class frmLANTAZOMode
             If btnCancel.Text = "E&xit" Then
                 Me.Close()
             Else
-                SetButtons(False)
+                LoadUI()
             End If
         Catch ex As Exception
             mstrError = ex.Message

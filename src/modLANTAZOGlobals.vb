@@ -100,6 +100,7 @@ Public Module modLANTAZOGlobals
             frmSettings.mblnComingFromMain = False
             frmSettings.ShowDialog()
         End If
+        objSettings.LoadModeSettings()      'The saved settings, before the main window reads them
         Application.Run(New frmDEPmain)
     End Sub
 

@@ -37,6 +37,13 @@ Public Class MainWindowTests
         Return Directory.GetFiles(pstrFolder).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f).ToArray
     End Function
 
+    ''' <summary>
+    ''' The order number an order file of strLocalExportPath holds in its header.
+    ''' </summary>
+    Private Function HeaderNo(ByVal pstrFile As String) As String
+        Return Mid(File.ReadAllLines(Path.Combine(objSettings.strLocalExportPath, pstrFile))(0), 10, 6)
+    End Function
+
     Private Function Fresh() As clsLANTAZOSettings
         Fresh = New clsLANTAZOSettings With {.strRegistryKey = TestHost.strTestKey}
         Fresh.LoadModeSettings()
@@ -82,7 +89,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub OrderFromNewIsHeldMarkedCopiedEditedAndDeleted()
-        Dim strLog As New List(Of String), strEdit As String = ""
+        Dim strLog As New List(Of String), strEdit As String = "", strCopyNo As String = ""
         Dim Rows = Function(f As frmDEPmain) String.Join(" ", f.dgOrders.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value & r.Cells(8).Value))
         FormDriver.Answer("Yes")
         RunMain(Sub(f)
@@ -101,6 +108,7 @@ Public Class MainWindowTests
                     ClickCell(f, f.dgOrders, 2, 0, MouseButtons.Right)
                     f.CopyToolStripMenuItem.PerformClick()
                     strLog.Add(Rows(f))
+                    strCopyNo = HeaderNo("H000123000002O00000000.ORD")
                     ' Edit opens the copy (the first row) in the order screen; a PO is typed and saved.
                     OnShown(Of frmLANTAZOOrderEdit)(Sub(o)
                                                        strEdit = o.txtCustNo.Text & " " & o.txtRemoteOrderNo.Text
@@ -117,6 +125,7 @@ Public Class MainWindowTests
         ' The Select cell holds a Boolean, which a check box cell draws ticked (True) or not.
         Assert.Equal({"FalseH000123000001O00000000.ORD", "TrueX000123000001O00000000.ORD", "FalseH000123000001O00000000.ORD",
                       "FalseH000123000002O00000000.ORD FalseH000123000001O00000000.ORD", "FalseH000123000002O00000000.ORD"}, strLog)
+        Assert.Equal("000002", strCopyNo)
         Assert.Equal("000123 000002", strEdit)
         Assert.Equal({"H000123000002O00000000.ORD"}, Files(objSettings.strLocalExportPath))
         Dim objOrder As New clsLANTAZOOrder
@@ -221,12 +230,13 @@ Public Class MainWindowTests
         Assert.Equal({"S000124000012O00100003.ORD"}, strLeft)
         Assert.Contains("Copied order 000012 to 000001", strMessages)
         Assert.Equal("FalseH000124000001O00100003.ORD", strGrid)
+        Assert.Equal("000001", HeaderNo("H000124000001O00100003.ORD"))
         Assert.Equal(1, Fresh().intLastOrderNumber)
     End Sub
 
     <Fact>
     Public Sub ModeSettingsEditAfterAdminLoginSaveAndTestTheDevice()
-        Dim strLoaded As String = "", blnLocked As Boolean = True, strRefused As String = "", blnOpen As Boolean = False, blnEditing As Boolean = False
+        Dim strLoaded As String = "", blnLocked As Boolean = True, strRefused As String = "", blnOpen As Boolean = False, blnEditing As Boolean = False, strCancelled As String = ""
         FormDriver.Answer("No")
         RunMain(Sub(f)
                     OnShown(Of frmLANTAZOMode)(Sub(m)
@@ -247,6 +257,11 @@ Public Class MainWindowTests
                                                    m.cboDevice.SelectedIndex = 2
                                                    m.btnSave.PerformClick()
                                                    m.btnTest.PerformClick()
+                                                   ' Cancel after an edit brings back the saved customer.
+                                                   m.btnEdit.PerformClick()
+                                                   m.txtCustNo.Text = "999"
+                                                   m.btnCancel.PerformClick()
+                                                   strCancelled = m.txtCustNo.Text
                                                    m.btnCancel.PerformClick()
                                                End Sub)
                     f.ModeSettingsToolStripMenuItem.PerformClick()
@@ -262,11 +277,12 @@ Public Class MainWindowTests
         Assert.Contains("device B, customer 124, salesman 7", File.ReadAllText(Path.Combine(mobjStandIns.strHostFolder, "orders", "TESTB.TXT")))
         Dim objSaved As clsLANTAZOSettings = Fresh()
         Assert.Equal("124 7 B 2", objSaved.strCustNo & " " & objSaved.strSlsmnNo & " " & objSaved.strDeviceCode & " " & objSaved.intDeviceIndex)
+        Assert.Equal("124", strCancelled)
         Assert.Equal("124", objSettings.strCustNo)
     End Sub
 
     <Fact>
-    Public Sub InitialSettingsAndPassthroughSaveTheirValues()
+    Public Sub InitialSettingsAndPassthroughSaveTheirValuesForTheNextStart()
         Dim strPDF As String = Path.Combine(mstrRoot, "Receipt.pdf")
         FormDriver.Answer("OK")
         RunMain(Sub(f)
@@ -276,15 +292,25 @@ Public Class MainWindowTests
                                                           End Sub)
                     f.InitialSettingsToolStripMenuItem.PerformClick()
                     OnShown(Of frmLANTAZOPassthrough)(Sub(d)
-                                                          CType(d.tlpRows.Controls("blnEnableOrderPrinting"), CheckBox).Checked = True
+                                                          CType(d.tlpRows.Controls("blnScreenRotate"), CheckBox).Checked = True
                                                           d.btnSave.PerformClick()
                                                       End Sub)
                     f.PassthroughToolStripMenuItem.PerformClick()
                 End Sub)
+        ' A restart: Sub Main with a new settings object, as the program starts.
+        Dim strLog As String = ""
+        objSettings = New clsLANTAZOSettings With {.strRegistryKey = TestHost.strTestKey}
+        OnShown(Of frmDEPmain)(Sub(f)
+                                   strLog = f.rtbNotes.Text
+                                   f.Close()
+                               End Sub)
+        modLANTAZOGlobals.Main()
+        Check()
         Assert.Equal(strPDF, objSettings.strPDFOrder)
-        Assert.True(objSettings.blnEnableOrderPrinting)
+        Assert.True(objSettings.blnScreenRotate)
         Assert.Equal(strPDF, Fresh().strPDFOrder)
-        Assert.True(Fresh().blnEnableOrderPrinting)
+        Assert.Contains("Initializing Tablet Functions...", strLog)
+        Assert.DoesNotContain("Screen rotation is turned off.", strLog)
     End Sub
 
     <Fact>
