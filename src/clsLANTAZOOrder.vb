@@ -110,6 +110,14 @@ Public Class clsLANTAZOOrder
     End Function
 
     ''' <summary>
+    ''' Puts pstrOrderNo into the header of the order file at pstrPath, where SaveOrder writes the
+    ''' number (a copy takes the number of its new name).
+    ''' </summary>
+    Public Shared Sub RenumberFile(ByVal pstrPath As String, ByVal pstrOrderNo As String)
+        File.WriteAllText(pstrPath, File.ReadAllText(pstrPath).Remove(9, 6).Insert(9, pstrOrderNo))
+    End Sub
+
+    ''' <summary>
     ''' Writes the header and the lines of pobjSelItems into the export folder; a name that changed
     ''' replaces the order's earlier file.
     ''' </summary>

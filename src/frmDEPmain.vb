@@ -537,7 +537,7 @@ Public Class frmDEPmain
             ' File.Copy does not overwrite, so an existing target throws here. The copy keeps the
             ' source's status letter; its header then takes the new number, as its name does.
             File.Copy(strFromPath, strToPath)
-            File.WriteAllText(strToPath, File.ReadAllText(strToPath).Remove(9, 6).Insert(9, strNewNo))
+            clsLANTAZOOrder.RenumberFile(strToPath, strNewNo)
             strMessage("Copied order " & mstrSelOrderNo & " to " & strNewNo)
             'Reload the grid with the files
             LoadGrid()

@@ -381,7 +381,7 @@ Public Class frmLANTAZOHistory
             ' saved only after a successful copy, so a failed copy does not use up a number.
             File.Copy(strSourceFilename, strTargetFilename)
             ' The copy's header takes the new number too, as its name does.
-            File.WriteAllText(strTargetFilename, File.ReadAllText(strTargetFilename).Remove(9, 6).Insert(9, strNewOrderNo))
+            clsLANTAZOOrder.RenumberFile(strTargetFilename, strNewOrderNo)
             strMessageBox("Copied order " & mstrSelOrderNo & " to " & strNewOrderNo)
             LoadGrid()
 
@@ -532,7 +532,7 @@ Public Class frmLANTAZOHistory
             ' saved only after a successful copy, so a failed copy does not use up a number.
             File.Copy(strSourceFilename, strTargetFilename)
             ' The copy's header takes the new number too, as its name does.
-            File.WriteAllText(strTargetFilename, File.ReadAllText(strTargetFilename).Remove(9, 6).Insert(9, strNewOrderNo))
+            clsLANTAZOOrder.RenumberFile(strTargetFilename, strNewOrderNo)
             strMessageBox("Copied order " & mstrSelOrderNo & " to " & strNewOrderNo)
             LoadGrid()
 
