@@ -20,7 +20,9 @@ Public Class clsLANTAZOItem
     Public blnNewItem As Boolean = True
 
     Public Sub FillNew(ByVal pstrItemNo As String)
-        strItemNum = pstrItemNo
+        ' In the order's warehouse and numbered as the item file is, so its line is found again.
+        strWarehouseCode = objSettings.strDefaultWarehouse
+        strItemNum = pstrItemNo.Trim.PadLeft(6, "0"c)
         strItemDesc = "New Item Not in Item File"
         blnNewItem = True
     End Sub

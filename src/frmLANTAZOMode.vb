@@ -229,8 +229,8 @@ Public Class frmLANTAZOMode
 
     Private Sub cboMode_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboMode.SelectedIndexChanged
         Try
-            ' Mode, customer and salesman edits go into objSettings at once. Cancel runs LoadUI,
-            ' which brings back the saved values.
+            ' Mode, customer and salesman edits go into objSettings at once. Cancel (LoadUI) and
+            ' closing the form bring back the saved values.
             mblnModeChanged = True
             objSettings.intModeIndex = cboMode.SelectedIndex
         Catch ex As Exception
@@ -480,6 +480,15 @@ Public Class frmLANTAZOMode
         Catch ex As Exception
             mstrError = ex.Message
             strMessageBox(mstrError, 1)
+        End Try
+    End Sub
+
+    Private Sub frmLANTAZOMode_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        'Closed while editing: the saved values come back, as on Cancel
+        Try
+            If btnCancel.Text <> "E&xit" Then objSettings.LoadModeSettings()
+        Catch ex As Exception
+            mstrError = ex.Message
         End Try
     End Sub
 

@@ -287,8 +287,12 @@ Partial Public Class frmLANTAZOOrderEdit
                 mobjSelItems = New clsLANTAZOSelItems
             End If
             mobjSelItems.strCustNum = mobjOrder.mstrCustNumber
+            ' The lines are looked up in the order's own warehouse.
+            cboWarehouse.SelectedItem = mobjOrder.mstrWarehouse
 
             mobjSelItems.LoadItemLines(mobjOrder.objLines)
+            ' Mono rebuilds the grid's columns when its handle is made, so it is made first.
+            Dim hwndGrid As IntPtr = dgLines.Handle
             'refresh the grid
             RefreshGrid()
             ' Set after RefreshGrid, so the order counts as unchanged straight after loading.

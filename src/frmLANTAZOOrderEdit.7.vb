@@ -293,7 +293,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
             ' Option Strict Off converts the order number text to the integer setting here. Text
             ' that cannot convert throws after SaveOrder has already written the order file.
-            objSettings.intLastOrderNumber = txtRemoteOrderNo.Text
+            If txtRemoteOrderNo.Text > objSettings.intLastOrderNumber Then objSettings.intLastOrderNumber = txtRemoteOrderNo.Text
             objSettings.SaveSettings()
 
             btnSave.Cursor = Cursors.Arrow
@@ -372,7 +372,7 @@ Partial Public Class frmLANTAZOOrderEdit
             strMessage("Saved order number " & txtRemoteOrderNo.Text & ". ")
             mstrFilename = mobjOrder.mstrNewFileName
 
-            objSettings.intLastOrderNumber = txtRemoteOrderNo.Text
+            If txtRemoteOrderNo.Text > objSettings.intLastOrderNumber Then objSettings.intLastOrderNumber = txtRemoteOrderNo.Text
             objSettings.SaveSettings()
 
             btnSave.Cursor = Cursors.Arrow

@@ -42,6 +42,9 @@ Public Class frmLANTAZOSettingRows
             If objField Is Nothing Then Continue For
             If TypeOf ctlValue Is CheckBox Then
                 objField.SetValue(objSettings, DirectCast(ctlValue, CheckBox).Checked)
+            ElseIf objField.Name.Contains("Path") Or objField.Name = "strPDFOrder" Then
+                ' A path is kept with this system's separator, as the defaults are.
+                objField.SetValue(objSettings, LocalPath(ctlValue.Text))
             Else
                 objField.SetValue(objSettings, Convert.ChangeType(ctlValue.Text, objField.FieldType))
             End If

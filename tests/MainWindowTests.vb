@@ -262,7 +262,10 @@ Public Class MainWindowTests
                                                    m.txtCustNo.Text = "999"
                                                    m.btnCancel.PerformClick()
                                                    strCancelled = m.txtCustNo.Text
-                                                   m.btnCancel.PerformClick()
+                                                   ' So does the close box.
+                                                   m.btnEdit.PerformClick()
+                                                   m.txtCustNo.Text = "888"
+                                                   m.Close()
                                                End Sub)
                     f.ModeSettingsToolStripMenuItem.PerformClick()
                 End Sub)

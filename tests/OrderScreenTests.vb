@@ -226,7 +226,7 @@ Public Class OrderScreenTests
         FormDriver.Answer("No")
         OpenOrder("000001", strFiles(0), Sub(f)
                                              strCredit = f.cboOrderType.Text & " " & f.cboDefReason.Text & " " & f.txtRoute.Text & " " & Lines(f)
-                                             f.Close()
+                                             f.btnSave.PerformClick()
                                          End Sub)
         OpenOrder("000002", strFiles(1), Sub(f)
                                              strPrebook = f.cboOrderType.Text & " " & f.txtRoute.Text & " " & f.dtpShipDate.Value.ToString("d") & " " & f.txtMessage.Text & " " & Lines(f)
@@ -234,6 +234,13 @@ Public Class OrderScreenTests
                                          End Sub)
         Assert.Equal("Credit Short DMG 000042/0x2", strCredit)
         Assert.Equal("Pre-book " & dteShip.ToString("MMddyy") & " " & dteShip.ToString("d") & " RUSH 000042/0x2", strPrebook)
+        ' The older order saved again, a new one still takes the next unused number.
+        Dim strNext As String = ""
+        OpenOrder("", "", Sub(f)
+                              strNext = f.txtRemoteOrderNo.Text
+                              f.Close()
+                          End Sub)
+        Assert.Equal("3", strNext)
     End Sub
 
     <Fact>
@@ -315,29 +322,34 @@ Public Class OrderScreenTests
 
     <Fact>
     Public Sub ShowAllColumnsShowsAndHidesTheColumns()
-        Dim strHidden As String = "", strShown As String = ""
+        Dim strHidden As String = "", strShown As String = "", strReopened As String = ""
+        Dim Visible = Function(f As frmLANTAZOOrderEdit) String.Join(",", {"Line", "Unit", "Price", "UP"}.Select(Function(c) f.dgLines.Columns(c).Visible))
         FormDriver.Answer("No")
         OpenOrder("", "", Sub(f)
                               TypeCustomer(f, "123")
                               TypeLine(f, "42", "3")
-                              Dim Visible = Function() String.Join(",", {"Line", "Unit", "Price", "UP"}.Select(Function(c) f.dgLines.Columns(c).Visible))
-                              strHidden = Visible()
+                              strHidden = Visible(f)
                               f.chkShowAllCol.Checked = True
-                              strShown = Visible()
-                              f.Close()
+                              strShown = Visible(f)
+                              f.chkShowAllCol.Checked = False
+                              f.btnSave.PerformClick()
                           End Sub)
+        ' A saved order, reopened, hides the same columns.
+        OpenOrder("000001", ExportFiles(), Sub(f)
+                                               strReopened = Visible(f)
+                                               f.Close()
+                                           End Sub)
         Assert.Equal("False,False,False,False", strHidden)
         Assert.Equal("True,True,True,True", strShown)
+        Assert.Equal(strHidden, strReopened)
     End Sub
 
     <Fact>
     Public Sub ItemOfAnotherWarehouseIsNotOnFileForTheOrder()
-        Dim strSearch As String = "", blnNoLine As Boolean
-        FormDriver.Answer("No")
+        Dim strSearch As String = "", strEdited As String = ""
+        FormDriver.Answer("Yes")
         OpenOrder("", "", Sub(f)
                               TypeCustomer(f, "123")
-                              f.txtItemNo.Text = "44"
-                              FormDriver.Invoke(f, "txtItemNo_Validated", f.txtItemNo, EventArgs.Empty)
                               OnShown(Of frmLANTAZOItemSearch)(Sub(s)
                                                                    s.txtSearch.Text = "lemon"
                                                                    s.btnSearch.PerformClick()
@@ -345,34 +357,76 @@ Public Class OrderScreenTests
                                                                    s.btnCancel.PerformClick()
                                                                End Sub)
                               f.btnItemSearch.PerformClick()
-                              blnNoLine = f.dgLines.Rows.Count = 0
+                              ' Added anyway, then its quantity edited like any line.
+                              TypeLine(f, "44", "2")
+                              PickLine(f, "000044")
+                              OnShown(Of frmLANTAZOQty)(Sub(q)
+                                                            q.txtQty.Text = "9"
+                                                            q.btnOK.PerformClick()
+                                                        End Sub)
+                              f.EditToolStripMenuItem.PerformClick()
+                              strEdited = Lines(f)
                               f.Close()
                           End Sub)
         Assert.Contains("Item not on file, Add anyway?", strMessages)
         Assert.StartsWith("0 items.", strSearch)
-        Assert.True(blnNoLine)
+        Assert.Equal("000044/0x9", strEdited)
+    End Sub
+
+    <Fact>
+    Public Sub OrderReopensOnItsOwnWarehouse()
+        Dim strReopened As String = ""
+        objSettings.blnMultipleWarehouse = True
+        objSettings.strWarehouses = "1,2"
+        FormDriver.Answer("No")
+        OpenOrder("", "", Sub(f)
+                              TypeCustomer(f, "123")
+                              f.cboWarehouse.SelectedItem = "2"
+                              TypeLine(f, "44", "2")
+                              f.btnSave.PerformClick()
+                          End Sub)
+        ' The last order used warehouse 1.
+        objSettings.strDefaultWarehouse = "1"
+        OpenOrder("000001", ExportFiles(), Sub(f)
+                                               Dim objRow As DataGridViewRow = f.dgLines.Rows(0)
+                                               strReopened = f.cboWarehouse.Text & " " & objRow.Cells("Item").Value & " " & objRow.Cells("UM").Value
+                                               f.Close()
+                                           End Sub)
+        Assert.Equal("2 LEMON SODA 2L CS", strReopened)
     End Sub
 
     <Fact>
     Public Sub ScansLoadFromTheFilesThatTheSettingsName()
         Dim strLines As String = ""
-        objSettings.intScanType = 1
-        objSettings.strPathFileLoadText = Path.Combine(mstrRoot, "Scans", "SCANS.TXT")
-        objSettings.strPathFileLoadCSV = Path.Combine(mstrRoot, "Scans", "SCANS.CSV")
-        Directory.CreateDirectory(Path.Combine(mstrRoot, "Scans"))
-        File.WriteAllLines(objSettings.strPathFileLoadText, {"000043" & vbTab & "CODE 39"})
+        ' The paths typed as on Windows; like the defaults, C: is a folder of the working folder.
+        Directory.SetCurrentDirectory(mstrRoot)
+        Dim strText As String = Path.Combine(mstrRoot, "C:", "Scans", "SCANS.TXT"), strCSV As String = Path.Combine(mstrRoot, "C:", "Scans", "SCANS.CSV")
+        Directory.CreateDirectory(Path.GetDirectoryName(strText))
+        File.WriteAllLines(strText, {"000043" & vbTab & "CODE 39"})
         ' 000044 is not in the order's warehouse: a new item.
-        File.WriteAllLines(objSettings.strPathFileLoadCSV, {"000044,CODE 39"})
+        File.WriteAllLines(strCSV, {"000044,CODE 39"})
+        OnShown(Of frmLANTAZOCollection)(Sub(d)
+                                             d.tlpRows.Controls("intScanType").Text = "1"
+                                             d.tlpRows.Controls("strPathFileLoadText").Text = "C:\Scans\SCANS.TXT"
+                                             d.tlpRows.Controls("strPathFileLoadCSV").Text = "C:\Scans\SCANS.CSV"
+                                             d.btnSave.PerformClick()
+                                         End Sub)
+        Dim frmCollection As New frmLANTAZOCollection
+        frmCollection.ShowDialog()
         FormDriver.Answer("No")
         OpenOrder("", "", Sub(f)
                               TypeCustomer(f, "123")
                               f.btnScannerDump.PerformClick()
+                              f.btnScannerClear.PerformClick()
                               objSettings.intScanType = 2
                               f.btnScannerDump.PerformClick()
+                              f.btnScannerClear.PerformClick()
                               strLines = Lines(f) & " " & String.Join(",", f.dgLines.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("Item").Value).OrderBy(Function(d) d))
                               f.Close()
                           End Sub)
         Assert.Equal("000043/0x1;000044/0x1 DIET COLA 12OZ CANS,New Item Not in Item File", strLines)
+        ' Clear deleted the files that Load read.
+        Assert.False(File.Exists(strText) Or File.Exists(strCSV))
     End Sub
 
     <Fact>
