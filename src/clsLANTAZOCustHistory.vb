@@ -57,8 +57,8 @@ Public Class clsLANTAZOCustHistory
                 mdtHistory = New DataTable()
             End If
 
-            ' The table is rebuilt from the saved files on every read.
-            LoadDataTable()
+            ' The table is rebuilt from the saved files on every read; a failed build is thrown.
+            If LoadDataTable() = False Then Throw New Exception(mstrError)
             Return (mdtHistory)
         End Get
     End Property
@@ -93,17 +93,17 @@ Public Class clsLANTAZOCustHistory
             If objFiles.Length > 0 Then
                 For Each lfFile As FileInfo In DirInfo1.GetFiles("S" & mstrCustNum & "*.ORD")
 
-                    ' Columns(intCol - 1) is the newest column; for the first file it is Avg, so a
-                    ' date column is always added. A later file with the same creation date steps
-                    ' back into that column, e.g. two files dated 03/01 both fill column 4.
-                    If lfFile.CreationTime.ToString("MM/dd/yyyy") <> mdtHistory.Columns(intCol - 1).ToString Then
+                    ' Each creation date has one column, added when first met. A later file with
+                    ' the same date, in any order, fills that column, e.g. two files dated 03/01
+                    ' both fill column 4.
+                    If Not mdtHistory.Columns.Contains(lfFile.CreationTime.ToString("MM/dd/yyyy")) Then
                         'insert new column
                         mdtHistory.Columns.Add(lfFile.CreationTime.ToString("MM/dd/yyyy"))
-
+                        intCol = mdtHistory.Columns.Count - 1
                     Else
-                        intCol = intCol - 1
+                        intCol = mdtHistory.Columns(lfFile.CreationTime.ToString("MM/dd/yyyy")).Ordinal
                     End If
-                    LoadPreviousOrder(lfFile.Name)
+                    If LoadPreviousOrder(lfFile.Name) = False Then Throw New Exception(mstrError)
                     For intCnt = 0 To mobjSelItems.dtItems.Rows.Count - 1
 
                         drNR = mdtHistory.NewRow()

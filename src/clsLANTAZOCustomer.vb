@@ -77,7 +77,7 @@ Public Class clsLANTAZOCustomer
                     mstrCustNumber = strTemp.PadLeft(mintCustNumberLength)
                 Catch exStringOverflow As Exception
                     'save what we got and move on
-                    mstrCustNumber = strTemp.PadLeft(mintCustNumberLength)
+                    mstrCustNumber = Mid(strTempString, intStartingPosition + 1).PadLeft(mintCustNumberLength)
                 End Try
 
 
@@ -87,7 +87,7 @@ Public Class clsLANTAZOCustomer
                     mstrCustomer = strTemp.PadLeft(mintCustomerLength)
                 Catch exStringOverflow As Exception
                     'save what we got and move on
-                    mstrCustomer = strTemp.PadLeft(mintCustomerLength)
+                    mstrCustomer = Mid(strTempString, intStartingPosition + 1).PadLeft(mintCustomerLength)
                 End Try
 
 
@@ -97,7 +97,7 @@ Public Class clsLANTAZOCustomer
                     mstrAddress1 = strTemp.PadLeft(mintAddress1Length)
                 Catch exStringOverflow As Exception
                     'save what we got and move on
-                    mstrAddress1 = strTemp.PadLeft(mintAddress1Length)
+                    mstrAddress1 = Mid(strTempString, intStartingPosition + 1).PadLeft(mintAddress1Length)
                 End Try
 
 
@@ -107,7 +107,7 @@ Public Class clsLANTAZOCustomer
                     mstrCity = strTemp.PadLeft(mintCityLength)
                 Catch exStringOverflow As Exception
                     'save what we got and move on
-                    mstrCity = strTemp.PadLeft(mintCityLength)
+                    mstrCity = Mid(strTempString, intStartingPosition + 1).PadLeft(mintCityLength)
                 End Try
 
 
@@ -117,7 +117,7 @@ Public Class clsLANTAZOCustomer
                     mstrState = strTemp.PadLeft(mintStateLength)
                 Catch exStringOverflow As Exception
                     'save what we got and move on
-                    mstrState = strTemp.PadLeft(mintStateLength)
+                    mstrState = Mid(strTempString, intStartingPosition + 1).PadLeft(mintStateLength)
                 End Try
 
 
@@ -127,7 +127,7 @@ Public Class clsLANTAZOCustomer
                     mstrBranchCode = strTemp.PadLeft(mintBranchCodeLength)
                 Catch exStringOverflow As Exception
                     'save what we got and move on
-                    mstrBranchCode = strTemp.PadLeft(mintBranchCodeLength)
+                    mstrBranchCode = Mid(strTempString, intStartingPosition + 1).PadLeft(mintBranchCodeLength)
                 End Try
 
 
@@ -137,7 +137,7 @@ Public Class clsLANTAZOCustomer
                     mstrSlsmnNo = strTemp.PadLeft(mintSlsmnNoLength)
                 Catch exStringOverflow As Exception
                     'save what we got and move on
-                    mstrSlsmnNo = strTemp.PadLeft(mintSlsmnNoLength)
+                    mstrSlsmnNo = Mid(strTempString, intStartingPosition + 1).PadLeft(mintSlsmnNoLength)
                 End Try
 
 
@@ -152,7 +152,9 @@ Public Class clsLANTAZOCustomer
             Loop
             sr.Close()
 
-            Return (True)
+            ' Only a record of this number counts as loaded.
+            If pstrCustNo <> mstrCustNumber Then mstrError = mstrError & "::LoadCustomer-Customer " & pstrCustNo & " not found."
+            Return (pstrCustNo = mstrCustNumber)
         Catch exError As Exception
             ' Errors are appended to earlier ones with a ::LoadCustomer- prefix instead of
             ' replacing them.

@@ -319,8 +319,8 @@ Public Class clsLANTAZOSelItem
                 sngExtended = intQty * sngUP
             End If
 
-            'Assign fields
-            mstrPrice = sngPrice.ToString("N2")
+            'Assign fields; the price has no thousands separator, so Val reads it back whole
+            mstrPrice = sngPrice.ToString("F2")
             mstrUP = sngUP.ToString("N2")
             mstrExtended = sngExtended.ToString("N2")
             Return True

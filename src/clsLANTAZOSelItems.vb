@@ -223,7 +223,6 @@ Public Class clsLANTAZOSelItems
                 If objRow Is Nothing Then
                     strKey(1) = pstrItemNum
                     objRow = mdtItems.Rows.Find(strKey)
-                    objRow.Delete()
                 End If
                 objRow.Delete()
             Catch ex As Exception
@@ -614,8 +613,8 @@ Public Class clsLANTAZOSelItems
 
                 objRow = mdtItems.NewRow
                 ' The line number comes from the removed old-unit row when there was one;
-                ' otherwise it is the row count plus one.
-                If intLineNum = 0 Then intLineNum = mdtItems.Rows.Count + 1
+                ' otherwise it follows the last line.
+                If intLineNum = 0 Then intLineNum = getLastLineNumber()
                 objRow.Item(enumDTColumns.inteColLine) = intLineNum
                 objRow.Item(enumDTColumns.inteColWhseCd) = strKey(0)
                 objRow.Item(enumDTColumns.inteColItem) = strKey(1)
@@ -626,7 +625,12 @@ Public Class clsLANTAZOSelItems
                 objRow.Item(enumDTColumns.inteColUM) = getUM(strKey(1), CStr(Val(strKey(2))))
                 objRow.Item(enumDTColumns.inteColPrice) = Val(pstrPrice)
                 objRow.Item(enumDTColumns.inteColUP) = getRegularPrice(mstrCustNum.Trim & "," & strKey(1).Trim, strKey(2))
-                objRow.Item(enumDTColumns.inteColExtended) = getExtendedPrice(pstrQty, CStr(objRow.Item(enumDTColumns.inteColUP)))
+                ' A price above zero overrides the regular price, as on an existing row.
+                If Val(objRow.Item(enumDTColumns.inteColPrice)) = 0 Then
+                    objRow.Item(enumDTColumns.inteColExtended) = getExtendedPrice(pstrQty, CStr(objRow.Item(enumDTColumns.inteColUP)))
+                Else
+                    objRow.Item(enumDTColumns.inteColExtended) = getExtendedPrice(pstrQty, CStr(objRow.Item(enumDTColumns.inteColPrice)))
+                End If
                 objRow.Item(enumDTColumns.inteColCR) = pstrCR
                 objRow.Item(enumDTColumns.inteColItemDesc) = strItemDesc
                 mdtItems.Rows.Add(objRow)
@@ -754,7 +758,7 @@ Public Class clsLANTAZOSelItems
                 objRow.Item(enumDTColumns.inteColUnit) = Val(pobj.Item(intItem).mstrUnit)
                 objRow.Item(enumDTColumns.inteColQty) = Val(pobj.Item(intItem).mstrQty)
                 objRow.Item(enumDTColumns.inteColUM) = getUM(strItem, CStr(Val(pobj.Item(intItem).mstrUnit)))
-                objRow.Item(enumDTColumns.inteColPrice) = pobj.Item(intItem).msngPrice.ToString("N2")
+                objRow.Item(enumDTColumns.inteColPrice) = pobj.Item(intItem).msngPrice.ToString("F2")
                 objRow.Item(enumDTColumns.inteColUP) = getRegularPrice(strCustNum & "," & pobj.Item(intItem).mstrItemNo, pobj.Item(intItem).mstrUnit)
                 ' Column 4 is Qty. A positive saved price is billed as given; otherwise the
                 ' regular price is used.

@@ -98,7 +98,8 @@ Public Class frmDEPDOHistory
                             Next
                         Else
                             objRow = mdt.NewRow()
-                            For counter = 0 To intHeaderCount
+                            ' A short row fills only the fields it has.
+                            For counter = 0 To Math.Min(intHeaderCount, currentRow.GetUpperBound(0))
                                 ' Column 0 is the editable "Qty", so file field N goes to table
                                 ' column N + 1.
                                 objRow(counter + 1) = currentRow(counter).ToString
@@ -108,7 +109,7 @@ Public Class frmDEPDOHistory
                     End If
                 Catch ex As Microsoft.VisualBasic.FileIO.MalformedLineException
                     ' A malformed line is skipped after a message, and reading continues.
-                    MsgBox("Line " & ex.Message & "is not valid and will be skipped.")
+                    MsgBox("Line " & ex.LineNumber & " is not valid and will be skipped.")
                 End Try
             Loop
             MyReader.Dispose()
@@ -526,8 +527,8 @@ Public Class frmDEPDOHistory
     End Sub
 
     ''' <summary>
-    ''' Blank or whitespace text never changes the label. Because of this, strMessage("") leaves the
-    ''' last message in place. A positive pintColor adds the "Error : " prefix.
+    ''' strMessage("") clears the label; a blank error leaves it unchanged. A positive pintColor adds
+    ''' the "Error : " prefix.
     ''' </summary>
     Private Sub strMessage(ByVal pstrMessage As String, Optional ByVal pintColor As Integer = 0)
         Dim objColor As Color = Drawing.Color.Black
@@ -537,9 +538,7 @@ Public Class frmDEPDOHistory
                 lblMessage.Text = "Error : " & pstrMessage
             End If
         Else
-            If pstrMessage.Trim.Length > 0 Then
-                lblMessage.Text = pstrMessage
-            End If
+            lblMessage.Text = pstrMessage
         End If
     End Sub
 
@@ -564,7 +563,7 @@ Public Class frmDEPDOHistory
         Try
             strMessage("Initializing Tablet Functions...")
             ' The handler is attached only when screen rotation is enabled in the settings.
-            ' Because the event is static, it keeps a reference to this form.
+            ' Because the event is static, it keeps a reference to this form until it closes.
             If objSettings.blnScreenRotate Then
                 AddHandler Microsoft.Win32.SystemEvents.DisplaySettingsChanged, AddressOf DetectScreenRotation
             End If
@@ -573,6 +572,11 @@ Public Class frmDEPDOHistory
             mstrError = ex.Message
             strMessageBox(mstrError, 1)
         End Try
+    End Sub
+
+    Private Sub frmDEPDOHistory_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ' SystemEvents is static: the rotation handler goes when the form closes, or it keeps the form.
+        RemoveHandler Microsoft.Win32.SystemEvents.DisplaySettingsChanged, AddressOf DetectScreenRotation
     End Sub
 
     Private Sub DetectScreenRotation(ByVal sender As Object, ByVal e As System.EventArgs)

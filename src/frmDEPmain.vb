@@ -532,7 +532,7 @@ Public Class frmDEPmain
             strNewNo = intNewNo.ToString.PadLeft(6)
             strNewNo = strNewNo.Replace(" ", "0")
             strFromPath = objSettings.strLocalExportPath & IO.Path.DirectorySeparatorChar & mstrSelOrderFilename
-            strToPath = objSettings.strLocalExportPath & IO.Path.DirectorySeparatorChar & mstrSelOrderFilename.Replace(mstrSelOrderNo, strNewNo)
+            strToPath = objSettings.strLocalExportPath & IO.Path.DirectorySeparatorChar & mstrSelOrderFilename.Remove(7, 6).Insert(7, strNewNo)
 
             ' File.Copy does not overwrite, so an existing target throws here. The copy keeps the
             ' source's status letter; its header then takes the new number, as its name does.

@@ -176,52 +176,53 @@ Public Class frmLANTAZO10key
     End Sub
 
     Private Sub btn1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles btn1.KeyPress
-        ' The digit is appended before ProcessKeyPress, so the length check counts it.
-        strData &= e.KeyChar
+        ' A digit is appended before ProcessKeyPress, so the length check counts it; Enter,
+        ' Backspace and other keys are not added.
+        If "0123456789".Contains(e.KeyChar) Then strData &= e.KeyChar
         e.Handled = ProcessKeyPress(e.KeyChar)
     End Sub
     Private Sub btn2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles btn2.KeyPress
-        strData &= e.KeyChar
+        If "0123456789".Contains(e.KeyChar) Then strData &= e.KeyChar
         e.Handled = ProcessKeyPress(e.KeyChar)
     End Sub
     Private Sub btn3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles btn3.KeyPress
-        strData &= e.KeyChar
+        If "0123456789".Contains(e.KeyChar) Then strData &= e.KeyChar
         e.Handled = ProcessKeyPress(e.KeyChar)
     End Sub
     Private Sub btn4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles btn4.KeyPress
-        strData &= e.KeyChar
+        If "0123456789".Contains(e.KeyChar) Then strData &= e.KeyChar
         e.Handled = ProcessKeyPress(e.KeyChar)
     End Sub
     Private Sub btn5_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles btn5.KeyPress
-        strData &= e.KeyChar
+        If "0123456789".Contains(e.KeyChar) Then strData &= e.KeyChar
         e.Handled = ProcessKeyPress(e.KeyChar)
     End Sub
     Private Sub btn6_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles btn6.KeyPress
-        strData &= e.KeyChar
+        If "0123456789".Contains(e.KeyChar) Then strData &= e.KeyChar
         e.Handled = ProcessKeyPress(e.KeyChar)
     End Sub
     Private Sub btn7_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles btn7.KeyPress
-        strData &= e.KeyChar
+        If "0123456789".Contains(e.KeyChar) Then strData &= e.KeyChar
         e.Handled = ProcessKeyPress(e.KeyChar)
     End Sub
     Private Sub btn8_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles btn8.KeyPress
-        strData &= e.KeyChar
+        If "0123456789".Contains(e.KeyChar) Then strData &= e.KeyChar
         e.Handled = ProcessKeyPress(e.KeyChar)
     End Sub
     Private Sub btn9_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles btn9.KeyPress
-        strData &= e.KeyChar
+        If "0123456789".Contains(e.KeyChar) Then strData &= e.KeyChar
         e.Handled = ProcessKeyPress(e.KeyChar)
     End Sub
     Private Sub btn0_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles btn0.KeyPress
-        strData &= e.KeyChar
+        If "0123456789".Contains(e.KeyChar) Then strData &= e.KeyChar
         e.Handled = ProcessKeyPress(e.KeyChar)
     End Sub
     Private Sub btnEnter_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles btnEnter.KeyPress
-        strData &= e.KeyChar
+        If "0123456789".Contains(e.KeyChar) Then strData &= e.KeyChar
         e.Handled = ProcessKeyPress(e.KeyChar)
     End Sub
     Private Sub btnBack_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles btnBack.KeyPress
-        strData &= e.KeyChar
+        If "0123456789".Contains(e.KeyChar) Then strData &= e.KeyChar
         e.Handled = ProcessKeyPress(e.KeyChar)
     End Sub
     Private Function ProcessKeyPress(ByVal pChar As Char) As Boolean
@@ -589,8 +590,9 @@ Public Class frmLANTAZO10key
         rtbTest.Visible = Not rtbTest.Visible
     End Sub
     Private Sub txtCust_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCust.GotFocus
-        ' Tapping the customer box switches entry back to the customer number and repaints the
-        ' highlights.
+        ' Tapping the customer box switches entry back to the customer number, with no digits yet,
+        ' and repaints the highlights.
+        If strField <> "Cust" Then strData = ""
         strField = "Cust"
         LoadUI()
     End Sub

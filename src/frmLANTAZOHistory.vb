@@ -368,9 +368,9 @@ Public Class frmLANTAZOHistory
             strNewOrderNo = intNewOrderNo.ToString.PadLeft(6)
             strNewOrderNo = strNewOrderNo.Replace(" ", "0")
             strOldOrderNo = mstrSelOrderFilename
-            ' Replace swaps every occurrence of the selected Seq# anywhere in the name, not only
-            ' positions 7-12. The first character is then forced to "H".
-            strNewFileName = mstrSelOrderFilename.Replace(mstrSelOrderNo, strNewOrderNo)
+            ' The Seq# at positions 8-13 of the name takes the new number. The first character is
+            ' then forced to "H".
+            strNewFileName = mstrSelOrderFilename.Remove(7, 6).Insert(7, strNewOrderNo)
             strNewFileName = "H" & strNewFileName.Substring(1, strNewFileName.Length - 1)
             strSourceFilename = objSettings.strLocalSavePath & IO.Path.DirectorySeparatorChar & strOldOrderNo
             ' The copy goes to the export folder, not the save folder. LoadGrid reads only the
@@ -521,9 +521,9 @@ Public Class frmLANTAZOHistory
             strNewOrderNo = intNewOrderNo.ToString.PadLeft(6)
             strNewOrderNo = strNewOrderNo.Replace(" ", "0")
             strOldOrderNo = mstrSelOrderFilename
-            ' Replace swaps every occurrence of the selected Seq# anywhere in the name, not only
-            ' positions 7-12. The first character is then forced to "H".
-            strNewFileName = mstrSelOrderFilename.Replace(mstrSelOrderNo, strNewOrderNo)
+            ' The Seq# at positions 8-13 of the name takes the new number. The first character is
+            ' then forced to "H".
+            strNewFileName = mstrSelOrderFilename.Remove(7, 6).Insert(7, strNewOrderNo)
             strNewFileName = "H" & strNewFileName.Substring(1, strNewFileName.Length - 1)
             strSourceFilename = objSettings.strLocalSavePath & IO.Path.DirectorySeparatorChar & strOldOrderNo
             strTargetFilename = objSettings.strLocalExportPath & IO.Path.DirectorySeparatorChar & strNewFileName
@@ -706,6 +706,11 @@ Public Class frmLANTAZOHistory
             strMessageBox(mstrError, 1)
         End Try
     End Sub
+    Private Sub frmLANTAZOHistory_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ' SystemEvents is static: the rotation handler goes when the form closes, or it keeps the form.
+        RemoveHandler SystemEvents.DisplaySettingsChanged, AddressOf DetectScreenRotation
+    End Sub
+
     Private Sub DetectScreenRotation(ByVal sender As Object, ByVal e As EventArgs)
         Try
             strMessage("Screen Rotation Detected: " & gobjSettings.Orientation())

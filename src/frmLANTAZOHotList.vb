@@ -125,7 +125,7 @@ Public Class frmLANTAZOHotList
                     End If
                 Catch ex As Microsoft.VisualBasic.FileIO.MalformedLineException
                     ' Only malformed lines are skipped. Reading continues with the next line.
-                    MsgBox("Line " & ex.Message & "is not valid and will be skipped.")
+                    MsgBox("Line " & ex.LineNumber & " is not valid and will be skipped.")
                 End Try
             End While
 
@@ -133,6 +133,7 @@ Public Class frmLANTAZOHotList
 
             Return True
         Catch ex As Exception
+            If tfprHotList IsNot Nothing Then tfprHotList.Dispose()
             mstrError = ex.Message
             strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
@@ -237,7 +238,7 @@ Public Class frmLANTAZOHotList
                         End If
                     End If
                 Catch ex As Microsoft.VisualBasic.FileIO.MalformedLineException
-                    MsgBox("Line " & ex.Message & "is not valid and will be skipped.")
+                    MsgBox("Line " & ex.LineNumber & " is not valid and will be skipped.")
                 End Try
             End While
 
@@ -253,6 +254,7 @@ Public Class frmLANTAZOHotList
 
             Return True
         Catch ex As Exception
+            If tfprHotList IsNot Nothing Then tfprHotList.Dispose()
             mstrError = ex.Message
             strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
@@ -400,10 +402,8 @@ Public Class frmLANTAZOHotList
                 lblMessage.Text = "Error : " & pstrMessage
             End If
         Else
-            ' Blank text leaves the previous message in place.
-            If pstrMessage.Trim.Length > 0 Then
-                lblMessage.Text = pstrMessage
-            End If
+            ' Blank text clears the line.
+            lblMessage.Text = pstrMessage
         End If
     End Sub
     'Updating the message box
@@ -439,6 +439,11 @@ Public Class frmLANTAZOHotList
             mstrError = ex.Message
             strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
+    End Sub
+
+    Private Sub frmLANTAZOHotList_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ' SystemEvents is static: the rotation handler goes when the form closes, or it keeps the form.
+        RemoveHandler SystemEvents.DisplaySettingsChanged, AddressOf DetectScreenRotation
     End Sub
 
     Private Sub DetectScreenRotation(ByVal sender As Object, ByVal e As EventArgs)

@@ -486,6 +486,8 @@ Public Class frmLANTAZOMode
     Private Sub frmLANTAZOMode_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         'Closed while editing: the saved values come back, as on Cancel
         Try
+            ' SystemEvents is static: the rotation handler goes when the form closes, or it keeps the form.
+            RemoveHandler Microsoft.Win32.SystemEvents.DisplaySettingsChanged, AddressOf DetectScreenRotation
             If btnCancel.Text <> "E&xit" Then objSettings.LoadModeSettings()
         Catch ex As Exception
             mstrError = ex.Message
@@ -748,8 +750,8 @@ Public Class frmLANTAZOMode
     End Sub
 
     ''' <summary>
-    ''' Blank or whitespace-only text leaves lblMessage as it was, so strMessage("") does not clear
-    ''' the pane. Any pintColor above zero adds the "Error : " prefix.
+    ''' Blank or whitespace-only text clears the pane. Any pintColor above zero adds the "Error : "
+    ''' prefix.
     ''' </summary>
     Private Sub strMessage(ByVal pstrMessage As String, Optional ByVal pintColor As Integer = 0)
         'Put a message in the format pane
@@ -762,6 +764,8 @@ Public Class frmLANTAZOMode
             Else
                 lblMessage.Text = pstrMessage
             End If
+        Else
+            lblMessage.Text = ""
         End If
     End Sub
 

@@ -227,12 +227,12 @@ Partial Public Class frmLANTAZOOrderEdit
             If mblnChanged Then
                 'If save then ask from the file name
                 If MsgBox("Would you like to save this order before exiting?", MsgBoxStyle.YesNo, "Save Changes to Order") = MsgBoxResult.Yes Then
-                    ' A failed save only shows a message. The close is never cancelled, so the
-                    ' unsaved changes are lost.
+                    ' A failed save shows a message and cancels the close, so the order stays open.
                     If PerformSave() Then
                         strMessageBox("Order Saved successfully.", 0)
                     Else
                         strMessageBox("Order could not be saved.", 0)
+                        e.Cancel = True
                     End If
                 Else
                     strMessageBox("Order not saved at user request.", 0)
@@ -420,14 +420,15 @@ Partial Public Class frmLANTAZOOrderEdit
             strMessage("", 0)
 
             ' Salesman mode is checked first and wins if corporate mode is also set.
+            ' Each loader shows its own error; its False fails the tab.
             If objSettings.blnSalesmanMode Then
-                LoadSalesmanUI()
+                If Not LoadSalesmanUI() Then Return False
 
             ElseIf objSettings.blnCorporateMode Then
-                LoadCorporateUI()
+                If Not LoadCorporateUI() Then Return False
 
             Else
-                LoadCustomerUI()
+                If Not LoadCustomerUI() Then Return False
 
             End If
             cboCustomer.Select()

@@ -194,7 +194,8 @@ Partial Public Class frmLANTAZOOrderEdit
             If Not LoadCustomerDetails(strVal) Then Throw New Exception(mstrError)
             intCboIndex = -1
             If mobjCustomer.mstrCustNumber <> strNull Then
-                intCboIndex = cboCustomer.FindString(mobjCustomer.mstrCustNumber)
+                ' Entries end in ":" and the number, so the number is matched at the end.
+                intCboIndex = cboCustomer.Items.Cast(Of Object).ToList.FindIndex(Function(o) o.ToString.EndsWith(":" & mobjCustomer.mstrCustNumber))
                 If intCboIndex >= 0 Then
                     cboCustomer.SelectedIndex = intCboIndex
                 Else
@@ -235,7 +236,8 @@ Partial Public Class frmLANTAZOOrderEdit
             If Not LoadCustomerDetails(strVal) Then Throw New Exception(mstrError)
             intCboIndex = -1
             If mobjCustomer.mstrCustNumber <> strNull Then
-                intCboIndex = cboCustomer.FindString(mobjCustomer.mstrCustNumber)
+                ' Entries end in ":" and the number, so the number is matched at the end.
+                intCboIndex = cboCustomer.Items.Cast(Of Object).ToList.FindIndex(Function(o) o.ToString.EndsWith(":" & mobjCustomer.mstrCustNumber))
                 If intCboIndex >= 0 Then
                     cboCustomer.SelectedIndex = intCboIndex
                 Else

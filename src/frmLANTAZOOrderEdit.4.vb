@@ -15,7 +15,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
             Try
                 ' Any Win32Exception from opening the page is shown to the user. Other exceptions
-                ' are dropped by the outer Catch without a message.
+                ' go to the message line through the outer Catch.
                 System.Diagnostics.Process.Start(sDCSiteName)
             Catch exception1 As System.ComponentModel.Win32Exception When exception1.ErrorCode = -2147467259
                 MessageBox.Show(exception1.Message)
@@ -26,7 +26,8 @@ Partial Public Class frmLANTAZOOrderEdit
             End Try
 
         Catch ex As Exception
-
+            mstrError = ex.Message
+            strMessage(mstrError, 1)
         End Try
 
     End Sub
@@ -469,13 +470,14 @@ Partial Public Class frmLANTAZOOrderEdit
                     PlayBeep()
 
                     ' Yes keeps the typed number and still returns True, so the caller goes on and
-                    ' adds a line for an item not in the item file.
+                    ' adds a line for an item not in the item file; an item GetItemDetails refuses
+                    ' returns False.
                     If MsgBox("Item not on file, Add anyway?", vbYesNo, "CALRODOR Express- Add to Order?") = vbYes Then
 
                         txtQty.Focus()
                         txtQty.Select(0, strItemNo.Length)
                         If strItemNo.Length > 0 Then
-                            GetItemDetails()
+                            If GetItemDetails() = False Then Return False
 
                         End If
                         ValidateItem2 = True
@@ -547,9 +549,9 @@ Partial Public Class frmLANTAZOOrderEdit
     ''' <summary>
     ''' GetItemDetails has no error path for an unknown item. It marks the item as new, keeps the
     ''' typed number in mstrSelItemNo and still loads the unit list, so an item not on file can be
-    ''' ordered.
+    ''' ordered. An inactive item on an order, or an error, returns False.
     ''' </summary>
-    Private Sub GetItemDetails()
+    Private Function GetItemDetails() As Boolean
         Try
 
             If mobjItem Is Nothing Then
@@ -568,7 +570,7 @@ Partial Public Class frmLANTAZOOrderEdit
                     PlayBeep()
                     txtItemNo.Select(0, txtItemNo.Text.Length)
                     txtItemNo.Focus()
-                    Exit Sub
+                    Return False
                 End If
                 LoadUnitCBO(mobjItem)
             Else
@@ -592,7 +594,7 @@ Partial Public Class frmLANTAZOOrderEdit
                         PlayBeep()
                         txtItemNo.Select(0, txtItemNo.Text.Length)
                         txtItemNo.Focus()
-                        Exit Sub
+                        Return False
                     End If
                     LoadUnitCBO(mobjItem)
                 Else
@@ -601,14 +603,15 @@ Partial Public Class frmLANTAZOOrderEdit
                     LoadUnitCBO(mobjItem)
                 End If
             End If
-
+            Return True
 
         Catch ex As Exception
             mstrError = ex.Message
             strMessage(mstrError, 1)
+            Return False
         End Try
 
-    End Sub
+    End Function
 
     ''' <summary>
     ''' GetItemDetails2 raises an error when the item is not found or is inactive. The caller then
@@ -716,13 +719,13 @@ Partial Public Class frmLANTAZOOrderEdit
                 End If
             End If
 
-            ' Index 1 is the second entry, which is unit 1 only when unit 1 was added. When
-            ' "0-SSU" is the only entry, setting index 1 throws, the error is ignored, and index 0
-            ' stays selected.
+            ' Index 1 is the second entry, which is unit 1 only when unit 1 was added, and only
+            ' then is it chosen. When "0-SSU" is the only entry, reading index 1 throws, the error
+            ' is ignored, and index 0 stays selected.
             If cboUnit.SelectedItem = "Unit 1" Then
                 cboItemUnit.SelectedIndex = 0
                 Try
-                    cboItemUnit.SelectedIndex = 1
+                    If cboItemUnit.Items(1).ToString.StartsWith("1-") Then cboItemUnit.SelectedIndex = 1
                 Catch ex As Exception
 
                 End Try

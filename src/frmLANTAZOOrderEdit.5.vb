@@ -192,7 +192,7 @@ End_Sub:
                 dgLines.Rows(intRow).Cells("Extended").Value = sngLineTotal.ToString("N2")
                 ' Each line is rounded to two decimals before it is added, so the order total
                 ' matches the sum of the Extended values shown.
-                sngTotal = sngTotal + Val(sngLineTotal.ToString("N2"))
+                sngTotal = sngTotal + Val(sngLineTotal.ToString("F2"))
             Next
 
             ' Errors outside the per-cell Try blocks are swallowed, which leaves the grid partly
@@ -218,7 +218,7 @@ End_Sub:
             For intRow = 0 To dgLines.RowCount - 1
                 ' Val returns 0 for a blank string without throwing. A line is counted as without
                 ' pricing only when reading Extended throws.
-                Try : sngExtended = CSng(Val(dgLines.Rows(intRow).Cells("Extended").Value))
+                Try : sngExtended = CSng(Val(Replace(dgLines.Rows(intRow).Cells("Extended").Value, ",", "")))
 
                 Catch exc As Exception
                     intNoPrice = intNoPrice + 1
@@ -226,7 +226,7 @@ End_Sub:
 
                 End Try
 
-                sngTotal = sngTotal + Val(sngExtended.ToString("N2"))
+                sngTotal = sngTotal + Val(sngExtended.ToString("F2"))
             Next
 
             lblProblemItems.Text = "Lines without pricing: " & intNoPrice
@@ -433,17 +433,19 @@ End_Sub:
                 Case 0
                     strMessage("Data clear successfully!")
                 Case 1
-                    strMessage("Could not initialize the device at comm port " & intPort)
+                    mstrError = "Could not initialize the device at comm port " & intPort
+                    strMessage(mstrError)
                 Case 2
-                    strMessage("Could not clear the data on the device at comm port " & intPort)
+                    mstrError = "Could not clear the data on the device at comm port " & intPort
+                    strMessage(mstrError)
                 Case Else
-                    strMessage("Could not clear the data on the device at comm port " & intPort)
+                    mstrError = "Could not clear the data on the device at comm port " & intPort
+                    strMessage(mstrError)
 
             End Select
-            ' The status only chooses the message, so this returns True for every device status.
-            ' False comes only from an exception, and that is the only case in which the dump's
-            ' "could not be cleared" branch runs.
-            Return True
+            ' Only status 0 is a cleared device; any other status, like an exception, returns
+            ' False with the reason in mstrError.
+            Return (lngStatus = 0)
 
         Catch exc As Exception
             mstrError = exc.Message

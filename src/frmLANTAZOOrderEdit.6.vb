@@ -164,6 +164,7 @@ Partial Public Class frmLANTAZOOrderEdit
             frmQty.objSelItem = mobjSelItems.FindItemUnit(mstrSelItemNo, mstrSelUnit)
 
             frmQty.ShowDialog()
+            frmQty.Dispose()
 
             RefreshGrid()
 
@@ -201,6 +202,7 @@ Partial Public Class frmLANTAZOOrderEdit
             strPrice = objSelItem.strPrice
             strCR = objSelItem.strCR
             frmLine.Dialog_Load(strOrderType, objSelItem, mobjOrder.mstrDefReason)
+            frmLine.Dispose()
 
             If objSelItem.strQty <> strNull Then
                 If objSelItem.strUnit <> strUnit Then

@@ -206,13 +206,13 @@ Partial Public Class frmLANTAZOOrderEdit
     End Function
 
     ''' <summary>
-    ''' PerformSave catches its own errors and returns False instead of throwing, so the form closes
-    ''' after this call whether the save worked, failed or found nothing to save.
+    ''' PerformSave catches its own errors and returns False instead of throwing. The form closes
+    ''' after this call when the save worked or found nothing to save, and stays open when it failed.
     ''' </summary>
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Try
 
-            PerformSave()
+            If PerformSave() = False And mblnChanged Then Exit Sub
 
             ' Mono validates every box as the form closes; what that sets does not count as a change.
             mblnLoading = True
@@ -360,9 +360,14 @@ Partial Public Class frmLANTAZOOrderEdit
             mobjOrder.mstrMessage = txtMessage.Text
             mobjOrder.mstrPONumber = txtPO.Text
 
-            mobjOrder.mstrExportStatus = "X"
-            mobjOrder.mstrOrderItemCnt = "99"
-            mobjOrder.mstrOrderPieceCnt = "99"
+            ' The counts and the export mark are the order's own, as on Save.
+            If chkExportOrder.Checked = True Then
+                mobjOrder.mstrExportStatus = "X"
+            Else
+                mobjOrder.mstrExportStatus = "H"
+            End If
+            mobjOrder.mstrOrderItemCnt = lblItemCnt.Text
+            mobjOrder.mstrOrderPieceCnt = lblPieceCnt.Text
 
 
             If mobjOrder.SaveOrder(mobjSelItems) = False Then
@@ -484,7 +489,7 @@ Partial Public Class frmLANTAZOOrderEdit
                 LoadDataFromUI(dgLines)
 
                 If objSettings.ExportToPDF(objSettings.strPDFOrder) = False Then
-                    mstrMessage += "Could not export " & sender.focuseditem.text & "."
+                    mstrMessage += "Could not export " & objSettings.strPDFOrder & "."
                 End If
 
                 If mstrMessage.Length > 0 Then

@@ -188,6 +188,11 @@ Partial Public Class frmLANTAZOOrderEdit
         End Try
     End Sub
 
+    Private Sub frmLANTAZOOrderEdit_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ' SystemEvents is static: the rotation handler goes when the form closes, or it keeps the form.
+        RemoveHandler SystemEvents.DisplaySettingsChanged, AddressOf DetectScreenRotation
+    End Sub
+
     Private Sub DetectScreenRotation(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             Dim bounds As Rectangle
@@ -248,9 +253,8 @@ Partial Public Class frmLANTAZOOrderEdit
     End Sub
 
     ''' <summary>
-    ''' An empty or blank message never changes lblMessage, so strMessage("") leaves the previous
-    ''' text showing. A Nothing message throws on Trim. pintColor above zero adds the "Error : "
-    ''' prefix.
+    ''' strMessage("") clears lblMessage; a blank error leaves it unchanged, and a Nothing error
+    ''' throws on Trim. pintColor above zero adds the "Error : " prefix and shows the text in red.
     ''' </summary>
     Private Sub strMessage(Optional ByVal pstrMessage As String = "", Optional ByVal pintColor As Integer = 0)
         Dim pclrColor As System.Drawing.Color = System.Drawing.Color.Black
@@ -260,10 +264,10 @@ Partial Public Class frmLANTAZOOrderEdit
                 lblMessage.Text = "Error : " & pstrMessage
             End If
         Else
-            If pstrMessage.Trim.Length > 0 Then
-                lblMessage.Text = pstrMessage
-            End If
+            ' Blank text clears the line.
+            lblMessage.Text = pstrMessage
         End If
+        lblMessage.ForeColor = pclrColor
     End Sub
 
     Private Sub strMessageBox(ByVal pstrMessage As String, Optional ByVal pintColor As Integer = 0)

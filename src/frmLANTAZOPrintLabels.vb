@@ -78,8 +78,8 @@ Public Class frmLANTAZOPrintLabels
 
 
     ''' <summary>
-    ''' Blank or whitespace messages leave the label unchanged, so strMessage("") does not clear
-    ''' earlier text. A nonzero pintColor adds the "Error : " prefix.
+    ''' strMessage("") clears the label; a blank error leaves it unchanged. A nonzero pintColor adds
+    ''' the "Error : " prefix and shows the text in red.
     ''' </summary>
     Private Sub strMessage(ByVal pstrMessage As String, Optional ByVal pintColor As Integer = 0)
         Dim pcolor As Color = Color.Black
@@ -89,8 +89,9 @@ Public Class frmLANTAZOPrintLabels
                 lblMessage.Text = "Error : " & pstrMessage
             End If
         Else
-            If pstrMessage.Trim.Length > 0 Then lblMessage.Text = pstrMessage
+            lblMessage.Text = pstrMessage
         End If
+        lblMessage.ForeColor = pcolor
     End Sub
     ''' <summary>
     ''' Blank messages do nothing. Otherwise the text goes to both the label and a modal MsgBox
@@ -113,7 +114,7 @@ Public Class frmLANTAZOPrintLabels
         Try
             strMessage("Initializing Tablet Functions...")
             ' SystemEvents is static, so it keeps this form referenced for as long as the handler
-            ' is attached.
+            ' is attached; FormClosed removes it.
             If objSettings.blnScreenRotate Then
                 AddHandler Microsoft.Win32.SystemEvents.DisplaySettingsChanged, _
                     AddressOf DetectScreenRotation
@@ -122,6 +123,11 @@ Public Class frmLANTAZOPrintLabels
             mstrError = ex.Message
             strMessageBox(mstrError, 1)
         End Try
+    End Sub
+
+    Private Sub frmLANTAZOPrintLabels_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ' SystemEvents is static: the rotation handler goes when the form closes, or it keeps the form.
+        RemoveHandler Microsoft.Win32.SystemEvents.DisplaySettingsChanged, AddressOf DetectScreenRotation
     End Sub
 
     Private Sub DetectScreenRotation(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -35,6 +35,17 @@ Public Class DataLayerTests
     End Sub
 
     <Fact>
+    Public Sub CustomerLoadsOnlyByItsNumberAndAShortLineKeepsItsOwnFields()
+        File.AppendAllText(objSettings.strCustomerPathFile, "CU000126SHORT CORNER" & vbCrLf)
+        Dim objCustomer As New clsLANTAZOCustomer
+        Assert.False(objCustomer.LoadCustomer("999999"))
+        Assert.True(objCustomer.LoadCustomer("000126"))
+        ' The name is what the line holds; the fields past its end are blank.
+        Assert.Equal("SHORT CORNER", objCustomer.mstrCustomer.Trim)
+        Assert.Equal("", objCustomer.mstrAddress1.Trim & objCustomer.mstrSlsmnNo.Trim)
+    End Sub
+
+    <Fact>
     Public Sub ItemsAreFoundByNumberWarehouseAndUPC()
         Dim objItems As clsLANTAZOItems = objSettings.objItems
         Assert.Equal("COLA 12OZ CANS", objItems.FindItem("42").strItemDesc)
@@ -167,6 +178,30 @@ Public Class DataLayerTests
     End Sub
 
     <Fact>
+    Public Sub PriceOverridesOfAThousandOrMoreStayWhole()
+        ' Unit 0 moved to unit 1 at 1000.00 each: 3 000 and 43's 11 (10 at 1.10).
+        Dim objSelItems As clsLANTAZOSelItems = NewLines()
+        Assert.True(objSelItems.ReplaceQtyPriceCR("42", "0", "1", "3", "1000", ""))
+        Assert.Equal(3011.0!, objSelItems.sngTotalOrder)
+
+        ' Saved, reopened, then its quantity edited with the price the line shows.
+        Dim objOrder As New clsLANTAZOOrder With {.mstrCustNumber = "000123", .mstrOrderNumber = "45", .mstrOrderType = "O", .mstrExportStatus = "X"}
+        objOrder.SaveOrder(objSelItems)
+        objOrder.LoadOrder(objOrder.mstrNewFileName)
+        Dim objLoaded As New clsLANTAZOSelItems With {.strCustNum = "000123"}
+        objLoaded.LoadItemLines(objOrder.objLines)
+        Dim objLine As clsLANTAZOSelItem = objLoaded.FindItemUnit("42", "1")
+        Assert.True(objLoaded.ReplaceQtyPriceCR("42", "1", "1", "4", objLine.strPrice, ""))
+        Assert.Equal(4011.0!, objLoaded.sngTotalOrder)
+
+        ' A price worked out twice is still the price entered.
+        objLine.strQty = "2"
+        objLine.CalculatePrice()
+        objLine.CalculatePrice()
+        Assert.Equal(2000.0!, objLine.sngExtended)
+    End Sub
+
+    <Fact>
     Public Sub RemovingALineLowersTheTotal()
         Dim objSelItems As clsLANTAZOSelItems = NewLines()
         Assert.Equal(1261.0!, objSelItems.sngTotalOrder)
@@ -177,7 +212,7 @@ Public Class DataLayerTests
 
     <Fact>
     Public Sub DeviceHistoryListsEachSentOrdersOwnLines()
-        For Each strOrder As String In {"45", "46"}
+        For Each strOrder As String In {"45", "46", "47"}
             Dim objOrder As New clsLANTAZOOrder
             objOrder.mstrCustNumber = "000123"
             objOrder.mstrOrderNumber = strOrder
@@ -189,11 +224,18 @@ Public Class DataLayerTests
             objOrder.SaveOrder(objLines)
             File.Move(Path.Combine(objSettings.strLocalExportPath, objOrder.mstrNewFileName), Path.Combine(objSettings.strLocalSavePath, objOrder.mstrNewFileName))
         Next
+        ' In the order the history reads them, sent on 03/01, 03/02, then 03/01 again (Mono takes
+        ' the creation time from the write time).
+        Dim objFiles() As FileInfo = New DirectoryInfo(objSettings.strLocalSavePath).GetFiles()
+        For intFile As Integer = 0 To 2
+            objFiles(intFile).LastWriteTime = New Date(2024, 3, 1 + intFile Mod 2)
+        Next
         Dim objHistory As New clsLANTAZOCustHistory
         objHistory.strCustNum = "000123"
         Dim dtHistory As DataTable = objHistory.dtHistory
-        Assert.Equal(3, dtHistory.Rows.Count)
-        Assert.Equal("000043", dtHistory.Rows(2)("ItemNo"))
-        Assert.Equal("DIET COLA 12OZ CANS", dtHistory.Rows(2)("Item"))
+        Assert.Equal(5, dtHistory.Rows.Count)
+        ' A column for each date.
+        Assert.Equal({"03/01/2024", "03/02/2024"}, dtHistory.Columns.Cast(Of DataColumn).Skip(4).Select(Function(c) c.ColumnName).OrderBy(Function(c) c).ToArray)
+        Assert.Equal("DIET COLA 12OZ CANS", dtHistory.Select("ItemNo = '000043'")(0)("Item"))
     End Sub
 End Class

@@ -122,7 +122,8 @@ Public Class OrderScreenTests
                               strLines = Lines(f)
                               f.Close()
                           End Sub)
-        Assert.Matches("^CORNER MARKET +:000123$", strCustomer)
+        ' The salesman's own entry for the customer is chosen.
+        Assert.Equal("CORNER MARKET:000123", strCustomer)
         Assert.StartsWith("1 items.", strSearch)
         Assert.Equal("2,6,1", strHistory)
         Assert.Equal("000042/0x7;000043/0x8;000044/0x1", strLines)
@@ -251,6 +252,8 @@ Public Class OrderScreenTests
                               OnShown(Of frmLANTAZO10key)(Sub(k)
                                                               Press(k, "999E")
                                                               strUnknown = k.strField & " " & k.lblItem.Text
+                                                              ' A letter typed on a digit button is refused, not kept.
+                                                              FormDriver.Invoke(k, "btn1_KeyPress", k.btn1, New KeyPressEventArgs("x"c))
                                                               Press(k, "123E")
                                                               strCustomer = k.strField & " " & f.txtCustNo.Text
                                                               Press(k, "42EE")
@@ -318,6 +321,68 @@ Public Class OrderScreenTests
         OpenOrder("000001", strFile, Sub(f) f.btnDelete.PerformClick())
         Assert.Equal({"Are you sure you want to delete this order?  Click OK to delete the order, cancel to return to the order."}, strMessages)
         Assert.Equal("", ExportFiles())
+    End Sub
+
+    <Fact>
+    Public Sub AFailedSaveKeepsTheOrderOpen()
+        Dim strExport As String = objSettings.strLocalExportPath, strAfterSave As String = ""
+        FormDriver.Answer("Yes")
+        OpenOrder("", "", Sub(f)
+                              TypeCustomer(f, "123")
+                              TypeLine(f, "42", "3")
+                              ' A file stands where the export folder goes, so the save fails.
+                              objSettings.strLocalExportPath = Path.Combine(mstrRoot, "EXPORT.DAT")
+                              File.WriteAllText(objSettings.strLocalExportPath, "")
+                              f.btnSave.PerformClick()
+                              strAfterSave = String.Join("|", strMessages) & f.lblMessage.Text
+                              ' Closed, saved at the prompt, and the save fails again: the order stays open.
+                              f.Close()
+                              objSettings.strLocalExportPath = strExport
+                              f.btnSave.PerformClick()
+                          End Sub)
+        Assert.StartsWith("Error : ", strAfterSave)
+        Assert.Contains("Order could not be saved.", strMessages)
+        Assert.Equal("X000123000001O00100003.ORD", ExportFiles())
+    End Sub
+
+    <Fact>
+    Public Sub AnInactiveItemIsRefusedAndUnitOneIsOnlyTakenWhereItSells()
+        Dim strLines As String = "", strUnit As String = ""
+        FormDriver.Answer("Yes")
+        OpenOrder("", "", Sub(f)
+                              TypeCustomer(f, "123")
+                              ' 000050 is discontinued: added anyway, it is still refused.
+                              f.txtItemNo.Text = "50"
+                              FormDriver.Invoke(f, "txtItemNo_KeyDown", f.txtItemNo, New KeyEventArgs(Keys.Return))
+                              strLines = Lines(f)
+                              ' 000042 sells in unit 1 as its standard unit, so the unit stays 0.
+                              f.cboUnit.SelectedItem = "Unit 1"
+                              f.txtItemNo.Text = "42"
+                              FormDriver.Invoke(f, "txtItemNo_Validated", f.txtItemNo, EventArgs.Empty)
+                              strUnit = f.cboItemUnit.Text
+                              f.Close()
+                          End Sub)
+        Assert.Contains("This item is inactive and cannot added.", strMessages)
+        Assert.Equal("", strLines)
+        Assert.Equal("0-SSU", strUnit)
+    End Sub
+
+    <Fact>
+    Public Sub AnUnreadableCustomerFileKeepsTheOrderScreenShut()
+        Dim blnShown As Boolean, tmrClose As New Timer With {.Interval = 100}
+        AddHandler tmrClose.Tick, Sub()
+                                      For Each f As frmLANTAZOOrderEdit In Application.OpenForms.OfType(Of frmLANTAZOOrderEdit).Where(Function(o) o.Visible).ToList
+                                          blnShown = True
+                                          f.Close()
+                                      Next
+                                  End Sub
+        objSettings.strCustomerPathFile = Path.Combine(mstrRoot, "NONE.DAT")
+        FormDriver.Answer("No")
+        tmrClose.Start()
+        Dim frmOrder As New frmLANTAZOOrderEdit
+        frmOrder.Dialog_Load("", "")
+        tmrClose.Stop()
+        Assert.False(blnShown)
     End Sub
 
     <Fact>
@@ -474,7 +539,7 @@ Public Class OrderScreenTests
         ' unit; 000043 (EAN) 2 more.
         File.WriteAllLines("OPTICON5.TXT", {"012345678905,UPC-A", "U2,CODE 39", "Q3,CODE 39", "Q2,CODE 39", "012345678912,UPC-A",
                                             "000042,CODE 39", "Q4,CODE 39", "012345678912,EAN-13", "Q2,CODE 39"})
-        Dim strScanned As String = "", strHistory As New List(Of String)
+        Dim strScanned As String = "", strHistory As New List(Of String), strCleared As String = ""
         Try
             FormDriver.Answer("Yes")
             OpenOrder("", "", Sub(f)
@@ -515,9 +580,13 @@ Public Class OrderScreenTests
                               Next
                               f.btnHistory.PerformClick()
                               strHistory.Add(frmHistory.Visible.ToString)
+                              ' The scanner's file is gone: no device on the port to clear.
+                              f.btnScannerClear.PerformClick()
+                              strCleared = f.lblMessage.Text
                               f.Close()
                           End Sub)
         ' A column for each sent order's date, a row for each of its lines.
         Assert.Equal({File.GetCreationTime(strSent).ToString("MM/dd/yyyy"), "000042 5", "000043 3", "000042 4", "False"}, strHistory)
+        Assert.Equal("Error : Could not initialize the device at comm port 5", strCleared)
     End Sub
 End Class
