@@ -691,7 +691,7 @@ Public Class clsLANTAZOSelItems
         Try
             Dim intColIndex As Integer
             For intColIndex = enumDTColumns.inteColLine To enumDTColumns.inteColCount - 1
-                If intColIndex = 0 Then
+                If intColIndex = enumDTColumns.inteColLine Then
                     mdtItems.Columns.Add(mstrDTColumn(intColIndex), System.Type.GetType("System.Int32"))
                 Else : mdtItems.Columns.Add(mstrDTColumn(intColIndex))
                 End If
@@ -729,7 +729,7 @@ Public Class clsLANTAZOSelItems
         Try
             Dim intColIndex As Integer
             For intColIndex = enumDTColumns.inteColLine To enumDTColumns.inteColCount - 1
-                If intColIndex = 0 Then
+                If intColIndex = enumDTColumns.inteColLine Then
                     mdtItems.Columns.Add(mstrDTColumn(intColIndex), System.Type.GetType("System.Int32"))
                 Else : mdtItems.Columns.Add(mstrDTColumn(intColIndex))
                 End If
@@ -760,12 +760,12 @@ Public Class clsLANTAZOSelItems
                 objRow.Item(enumDTColumns.inteColUM) = getUM(strItem, CStr(Val(pobj.Item(intItem).mstrUnit)))
                 objRow.Item(enumDTColumns.inteColPrice) = pobj.Item(intItem).msngPrice.ToString("F2")
                 objRow.Item(enumDTColumns.inteColUP) = getRegularPrice(strCustNum & "," & pobj.Item(intItem).mstrItemNo, pobj.Item(intItem).mstrUnit)
-                ' Column 4 is Qty. A positive saved price is billed as given; otherwise the
+                ' A positive saved price is billed as given; otherwise the
                 ' regular price is used.
                 If pobj.Item(intItem).msngPrice > 0 Then
-                    sngExtended = CSng(pobj.Item(intItem).msngPrice * Val(objRow(4)))
+                    sngExtended = CSng(pobj.Item(intItem).msngPrice * Val(objRow(enumDTColumns.inteColQty)))
                 Else
-                    sngExtended = CSng(Val(objRow.Item(enumDTColumns.inteColUP)) * Val(objRow(4)))
+                    sngExtended = CSng(Val(objRow.Item(enumDTColumns.inteColUP)) * Val(objRow(enumDTColumns.inteColQty)))
                 End If
                 objRow.Item(enumDTColumns.inteColExtended) = sngExtended.ToString("N2")
                 objRow.Item(enumDTColumns.inteColCR) = pobj.Item(intItem).mstrCReason

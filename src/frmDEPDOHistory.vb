@@ -26,7 +26,7 @@ Public Class frmDEPDOHistory
             InitTabletEvents()
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
 
         Try
@@ -46,7 +46,7 @@ Public Class frmDEPDOHistory
             Me.ShowDialog()
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -134,7 +134,7 @@ Public Class frmDEPDOHistory
             Return True
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
 
@@ -158,7 +158,7 @@ Public Class frmDEPDOHistory
             End If
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -188,7 +188,7 @@ Public Class frmDEPDOHistory
             Return True
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
 
@@ -212,7 +212,7 @@ Public Class frmDEPDOHistory
             End If
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -237,7 +237,7 @@ Public Class frmDEPDOHistory
             Return True
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
     End Function
@@ -260,7 +260,7 @@ Public Class frmDEPDOHistory
             End If
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -289,7 +289,7 @@ Public Class frmDEPDOHistory
             Return True
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
     End Function
@@ -315,7 +315,7 @@ Public Class frmDEPDOHistory
             End If
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -365,7 +365,7 @@ Public Class frmDEPDOHistory
             End If
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -401,7 +401,7 @@ Public Class frmDEPDOHistory
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -427,7 +427,7 @@ Public Class frmDEPDOHistory
             End If
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
     End Function
@@ -479,7 +479,7 @@ Public Class frmDEPDOHistory
             End If
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -488,7 +488,7 @@ Public Class frmDEPDOHistory
             Me.Close()
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -506,7 +506,7 @@ Public Class frmDEPDOHistory
             ' This puts the arrow cursor back before the error is shown.
             Me.Cursor = Windows.Forms.Cursors.Arrow
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -570,7 +570,7 @@ Public Class frmDEPDOHistory
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -587,7 +587,7 @@ Public Class frmDEPDOHistory
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 

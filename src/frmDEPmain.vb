@@ -37,7 +37,7 @@ Public Class frmDEPmain
             InitLog()
         Catch exError As Exception
             mstrError = exError.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
 
         Try
@@ -45,7 +45,7 @@ Public Class frmDEPmain
             InitTabletEvents()
         Catch exError As Exception
             mstrError = exError.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
 
         Try
@@ -54,7 +54,7 @@ Public Class frmDEPmain
             If RefreshUI() = False Then Throw New Exception(mstrError)
         Catch exError As Exception
             mstrError = exError.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
 
     End Sub
@@ -105,7 +105,7 @@ Public Class frmDEPmain
             Return True
         Catch exError As Exception
             mstrError = exError.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
     End Function
@@ -287,7 +287,7 @@ Public Class frmDEPmain
         Catch exError As Exception
             mstrError = exError.Message
             objEvents.WriteToLog(500, "Summary - RefreshUI : " & mstrError)
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
     End Function
@@ -306,7 +306,7 @@ Public Class frmDEPmain
             If LoadGrid() = False Then Throw New Exception(mstrError)
         Catch exError As Exception
             mstrError = exError.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -391,7 +391,7 @@ Public Class frmDEPmain
             Return True
         Catch exError As Exception
             mstrError = exError.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
     End Function
@@ -402,7 +402,7 @@ Public Class frmDEPmain
             If SelectOrder() = False Then Throw New Exception(mstrError)
         Catch exError As Exception
             mstrError = exError.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -414,7 +414,7 @@ Public Class frmDEPmain
                         If SelectOrder() = False Then Throw New Exception(mstrError)
 
                         'Check the status while we are here so we can verify for the proper value
-                        If dgOrders.Rows(mintSelOrderRow).Cells(0).Value = "true" Then
+                        If dgOrders.Rows(mintSelOrderRow).Cells(enumGridColumns.inteColSelect).Value = "true" Then
                             HoldOrder()
                         Else
                             CompleteOrder()
@@ -474,7 +474,7 @@ Public Class frmDEPmain
             End If
         Catch exError As Exception
             mstrError = exError.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -494,7 +494,7 @@ Public Class frmDEPmain
             LoadGrid()
         Catch exError As Exception
             mstrError = exError.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -514,7 +514,7 @@ Public Class frmDEPmain
             LoadGrid()
         Catch exError As Exception
             mstrError = exError.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -547,7 +547,7 @@ Public Class frmDEPmain
             objSettings.SaveDACordSettings()
         Catch exError As Exception
             mstrError = exError.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -562,7 +562,7 @@ Public Class frmDEPmain
             If LoadGrid() = False Then Throw New Exception(mstrError)
         Catch exError As Exception
             mstrError = exError.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -581,7 +581,7 @@ Public Class frmDEPmain
             strMessage("Deleted order " & mstrSelOrderNo)
         Catch exError As Exception
             mstrError = exError.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -598,7 +598,7 @@ Public Class frmDEPmain
             If LoadGrid() = False Then Throw New Exception(mstrError)
         Catch exError As Exception
             mstrError = exError.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -655,7 +655,7 @@ Public Class frmDEPmain
                     If objSettings.TestDeviceCnnForSend() = True Then
                         'Allow the files to be sent
                     Else
-                        strMessage("An update is required. Update your version from the Host Connection screen or contact your host for more details on updating. ", 1)
+                        strMessage("An update is required. Update your version from the Host Connection screen or contact your host for more details on updating. ", SELTAVO_MSG_ERR)
                         btnExport.Enabled = False
                         GoTo ExitExport
                     End If
@@ -664,7 +664,7 @@ Public Class frmDEPmain
                     If objSettings.TestDeviceCnnForSend() = True Then
                         'Allow the files to be sent
                     Else
-                        strMessage("It's recommended that you update your version. Update your version from the Host Connection screen or contact your host for more details on updating. ", 1)
+                        strMessage("It's recommended that you update your version. Update your version from the Host Connection screen or contact your host for more details on updating. ", SELTAVO_MSG_ERR)
                         btnExport.Enabled = True
                     End If
                 Else
@@ -713,7 +713,7 @@ ExitExport:
         Catch exError As Exception
             Me.Cursor = Cursors.Arrow
             mstrError = exError.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
             ' Any error during sending shows the connection as offline.
             DisplayCnnStatus(False)
         End Try
@@ -735,7 +735,7 @@ ExitExport:
             mstrError = exError.Message
             strMessage("Connection could not be established. " & mstrError)
             objEvents.WriteToLog(500, "Start - TestCnn : " & mstrError)
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         Finally
             btnTestCnn.Cursor = Cursors.Arrow
         End Try
@@ -750,13 +750,13 @@ ExitExport:
                 Return True
             Else
                 DisplayCnnStatus(False)
-                strMessageBox(objSettings.strError, 1)
+                strMessageBox(objSettings.strError, SELTAVO_MSG_ERR)
                 Return False
             End If
         Catch exError As Exception
             mstrError = exError.Message
             objEvents.WriteToLog(500, "Start - RefreshCNN E : " & mstrError)
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
     End Function
@@ -770,7 +770,7 @@ ExitExport:
         Catch exError As Exception
             mstrError = exError.Message
             objEvents.WriteToLog(500, "Start - RefreshCNN E : " & mstrError)
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 #End Region
@@ -811,7 +811,7 @@ ExitExport:
             End If
         Catch exError As Exception
             mstrError = exError.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -852,7 +852,7 @@ ExitExport:
             mstrError = exError.Message
             strMessage("Item file update failed. " & mstrError)
             objEvents.WriteToLog(500, "Summary - Item Update : " & mstrError)
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
             DisplayCnnStatus(False)
             ' Stops RefreshUI from retrying this download automatically. Manual buttons still
             ' work.
@@ -889,7 +889,7 @@ ExitExport:
             mstrError = exError.Message
             strMessage("UPC file update failed.")
             objEvents.WriteToLog(500, "Summary - UPCUpdate : " & mstrError)
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
             DisplayCnnStatus(False)
             mblnAutoLoadFiles = False
             Return False
@@ -923,7 +923,7 @@ ExitExport:
             mstrError = exError.Message
             strMessage("Price file update failed.")
             objEvents.WriteToLog(500, "Summary - PriceUpdate : " & mstrError)
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
             DisplayCnnStatus(False)
             mblnAutoLoadFiles = False
             Return False
@@ -962,7 +962,7 @@ ExitExport:
             mstrError = exError.Message
             strMessage("Customer file update failed.")
             objEvents.WriteToLog(500, "Summary - Customer Update : " & mstrError)
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
             DisplayCnnStatus(False)
             mblnAutoLoadFiles = False
             Return False
@@ -980,7 +980,7 @@ ExitExport:
             rtbNotes.Text &= objSettings.Orientation & vbCrLf
         Catch exError As Exception
             mstrError = exError.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
 
     End Sub
@@ -1050,7 +1050,7 @@ ExitExport:
 
         Catch exError As Exception
             mstrError = exError.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -1070,7 +1070,7 @@ ExitExport:
             If LoadGrid() = False Then Throw New Exception(mstrError)
         Catch exError As Exception
             mstrError = exError.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 #End Region
@@ -1146,7 +1146,7 @@ ExitExport:
         Catch exError As Exception
             Me.Cursor = Cursors.Arrow
             mstrError = exError.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 End Class

@@ -164,9 +164,9 @@ Public Class frmLANTAZO10key
             End Select
 
         Catch ex As Exception
-            ' Passing 1 prefixes the shown message with "Error : ".
+            ' SELTAVO_MSG_ERR prefixes the shown message with "Error : ".
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
     Private Sub frmLANTAZO10key_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress

@@ -34,7 +34,7 @@ Public Class frmLANTAZOHistory
             InitTabletEvents()
         Catch ex As Exception
             mstrError = ex.Message()
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
         ' This is a separate Try so the grid still loads when tablet setup fails.
         Try
@@ -43,7 +43,7 @@ Public Class frmLANTAZOHistory
             LoadGrid()
         Catch ex As Exception
             mstrError = ex.Message()
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -84,7 +84,7 @@ Public Class frmLANTAZOHistory
                         ' customer 123456, Seq# 000789, type A, 5 lines and quantity 00012. A name
                         ' shorter than 22 characters throws here; the inner Catch ends the loop
                         ' and leaves the remaining pre-added rows blank.
-                        objRow.Cells(0).Value = objfi.Name.Substring(1, 6)
+                        objRow.Cells(enumGridColumns.inteColCustNo).Value = objfi.Name.Substring(1, 6)
                         ' The customer lookup runs again only when the customer number differs
                         ' from the previous file's.
                         If strPrevCust <> objfi.Name.Substring(1, 6) Then
@@ -92,18 +92,18 @@ Public Class frmLANTAZOHistory
                             strPrevCust = objfi.Name.Substring(1, 6)
                         End If
                         If Len(objDACcust.mstrCustomer) > 0 Then
-                            objRow.Cells(1).Value = objDACcust.mstrCustomer
+                            objRow.Cells(enumGridColumns.inteColCustomer).Value = objDACcust.mstrCustomer
                         Else
-                            objRow.Cells(1).Value = "Not Loaded"
+                            objRow.Cells(enumGridColumns.inteColCustomer).Value = "Not Loaded"
                         End If
                         ' The Ordered date comes from the file's creation time, not from the name.
                         ' The column shows it in the "g" short date and time format.
-                        objRow.Cells(3).Value = objfi.CreationTime
-                        objRow.Cells(2).Value = objfi.Name.Substring(7, 6)
-                        objRow.Cells(4).Value = objfi.Name.Substring(13, 1)
-                        objRow.Cells(5).Value = objfi.Name.Substring(14, 3)
-                        objRow.Cells(6).Value = objfi.Name.Substring(17, 5)
-                        objRow.Cells(7).Value = objfi.Name
+                        objRow.Cells(enumGridColumns.inteColOrdered).Value = objfi.CreationTime
+                        objRow.Cells(enumGridColumns.inteColOrderNo).Value = objfi.Name.Substring(7, 6)
+                        objRow.Cells(enumGridColumns.inteColType).Value = objfi.Name.Substring(13, 1)
+                        objRow.Cells(enumGridColumns.inteColLines).Value = objfi.Name.Substring(14, 3)
+                        objRow.Cells(enumGridColumns.inteColQty).Value = objfi.Name.Substring(17, 5)
+                        objRow.Cells(enumGridColumns.inteColFilename).Value = objfi.Name
 
                         intLineCount += 1
                     Next
@@ -114,14 +114,14 @@ Public Class frmLANTAZOHistory
 
             ' Seq# is a zero-padded six-digit string, so the descending text sort matches
             ' descending numeric order.
-            dgOrders.Sort(dgOrders.Columns(2), System.ComponentModel.ListSortDirection.Descending)
+            dgOrders.Sort(dgOrders.Columns(enumGridColumns.inteColOrderNo), System.ComponentModel.ListSortDirection.Descending)
             ' The selected row is still -1 on first load, or past the end after a reload.
             ' SelectOrder then picks the last row, which after this sort is the lowest Seq#.
             SelectOrder()
             Return True
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
     End Function
@@ -307,7 +307,7 @@ Public Class frmLANTAZOHistory
             End If
         Catch ex As Exception
             mstrError = ex.Message()
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -327,8 +327,8 @@ Public Class frmLANTAZOHistory
                     mintSelOrderCol = -1
                     Exit Sub
                 End If
-                mstrSelOrderNo = dgOrders.Rows(hti.RowIndex).Cells(2).Value
-                mstrSelOrderFilename = dgOrders.Rows(hti.RowIndex).Cells(7).Value
+                mstrSelOrderNo = dgOrders.Rows(hti.RowIndex).Cells(enumGridColumns.inteColOrderNo).Value
+                mstrSelOrderFilename = dgOrders.Rows(hti.RowIndex).Cells(enumGridColumns.inteColFilename).Value
                 mintSelOrderRow = hti.RowIndex
                 mintSelOrderCol = hti.ColumnIndex
                 If e.Button = Windows.Forms.MouseButtons.Right Then
@@ -346,7 +346,7 @@ Public Class frmLANTAZOHistory
             End If
         Catch ex As Exception
             mstrError = ex.Message()
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -392,7 +392,7 @@ Public Class frmLANTAZOHistory
             Close()
         Catch ex As Exception
             mstrError = ex.Message()
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -414,7 +414,7 @@ Public Class frmLANTAZOHistory
             strMessage("Deleted order " & mstrSelOrderNo)
         Catch ex As Exception
             mstrError = ex.Message()
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -433,7 +433,7 @@ Public Class frmLANTAZOHistory
             End If
         Catch ex As Exception
             mstrError = ex.Message()
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -449,7 +449,7 @@ Public Class frmLANTAZOHistory
                 End If
                 If MsgBox("Are you sure you want to delete ALL orders?  Click OK to delete all orders, cancel to return without deleting.", MsgBoxStyle.OkCancel, "" & gstrAppName & " - Delete ALL Orders?") = MsgBoxResult.Ok Then
                     For intIndex = 0 To dgOrders.Rows.Count - 1
-                        mstrSelOrderFilename = dgOrders.Rows(intIndex).Cells(7).Value
+                        mstrSelOrderFilename = dgOrders.Rows(intIndex).Cells(enumGridColumns.inteColFilename).Value
                         strELFfile = objSettings.strLocalSavePath & IO.Path.DirectorySeparatorChar & mstrSelOrderFilename
                         ' Each file's error is recorded and skipped so the remaining files are
                         ' still deleted.
@@ -464,11 +464,11 @@ Public Class frmLANTAZOHistory
                 End If
             Catch ex As Exception
                 mstrError = ex.Message()
-                strMessageBox(mstrError, 1)
+                strMessageBox(mstrError, SELTAVO_MSG_ERR)
             End Try
         Catch ex As Exception
             mstrError = ex.Message()
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -494,7 +494,7 @@ Public Class frmLANTAZOHistory
             strMessage("Deleted order " & mstrSelOrderNo)
         Catch ex As Exception
             mstrError = ex.Message()
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -543,7 +543,7 @@ Public Class frmLANTAZOHistory
             Close()
         Catch ex As Exception
             mstrError = ex.Message()
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -568,7 +568,7 @@ Public Class frmLANTAZOHistory
 
         Catch ex As Exception
             mstrError = ex.Message()
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -617,7 +617,7 @@ Public Class frmLANTAZOHistory
             Me.Close()
         Catch ex As Exception
             mstrError = ex.Message()
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -636,7 +636,7 @@ Public Class frmLANTAZOHistory
             ' Restore the cursor in case it was changed before the failure.
             Me.Cursor = Cursors.Arrow
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -703,7 +703,7 @@ Public Class frmLANTAZOHistory
             AddHandler SystemEvents.DisplaySettingsChanged, AddressOf DetectScreenRotation
         Catch ex As Exception
             mstrError = ex.Message()
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
     Private Sub frmLANTAZOHistory_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
@@ -717,7 +717,7 @@ Public Class frmLANTAZOHistory
             Dim objRect As Rectangle = System.Windows.Forms.Screen.GetBounds(System.Windows.Forms.Screen.PrimaryScreen.Bounds)
         Catch ex As Exception
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 #End Region

@@ -22,7 +22,7 @@ Public Class frmLANTAZOMode
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
 
         ' Kept as a separate Try so a failure in the tablet setup above still lets the settings
@@ -34,7 +34,7 @@ Public Class frmLANTAZOMode
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
 
     End Sub
@@ -112,7 +112,7 @@ Public Class frmLANTAZOMode
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
             ' Cleared on failure too, so a failed load does not leave the flag set.
             mblnInitialLoad = False
             Return False
@@ -223,7 +223,7 @@ Public Class frmLANTAZOMode
             End If
         Catch ex As Exception
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -235,7 +235,7 @@ Public Class frmLANTAZOMode
             objSettings.intModeIndex = cboMode.SelectedIndex
         Catch ex As Exception
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -245,7 +245,7 @@ Public Class frmLANTAZOMode
             objSettings.strCustNo = txtCustNo.Text
         Catch ex As Exception
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -255,7 +255,7 @@ Public Class frmLANTAZOMode
             objSettings.strSlsmnNo = txtSlsmnNo.Text
         Catch ex As Exception
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -388,7 +388,7 @@ Public Class frmLANTAZOMode
             objSettings.strDeviceCode = cboDevice.Text
         Catch ex As Exception
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -401,7 +401,7 @@ Public Class frmLANTAZOMode
             objSettings.strRCVCode = nudSeq.Value
         Catch ex As Exception
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -413,7 +413,7 @@ Public Class frmLANTAZOMode
             objSettings.blnAllowAutoLabels = chkAllowAutoLabels.Checked
         Catch ex As Exception
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -440,7 +440,7 @@ Public Class frmLANTAZOMode
             Cursor = Cursors.Arrow
 
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -451,7 +451,7 @@ Public Class frmLANTAZOMode
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -479,7 +479,7 @@ Public Class frmLANTAZOMode
             mblnModeChanged = False
         Catch ex As Exception
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -500,7 +500,7 @@ Public Class frmLANTAZOMode
             PerformCancel()
         Catch ex As Exception
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -516,7 +516,7 @@ Public Class frmLANTAZOMode
             End If
         Catch ex As Exception
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -571,7 +571,7 @@ Public Class frmLANTAZOMode
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
     End Function
@@ -609,7 +609,7 @@ Public Class frmLANTAZOMode
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -655,7 +655,7 @@ Public Class frmLANTAZOMode
         Catch ex As Exception
             Cursor = Cursors.Arrow
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         Finally
             ' Runs on every path, so the wait cursor never stays after an error.
             Cursor = Cursors.Arrow
@@ -727,7 +727,7 @@ Public Class frmLANTAZOMode
         Catch ex As Exception
             Cursor = Cursors.Arrow
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -798,7 +798,7 @@ Public Class frmLANTAZOMode
             End If
         Catch ex As Exception
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -812,7 +812,7 @@ Public Class frmLANTAZOMode
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
 
     End Sub

@@ -19,7 +19,7 @@ Partial Public Class frmLANTAZOOrderEdit
             If Len(txtCustNo.Text) > 0 Then txtItemNo.Select()
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -54,7 +54,7 @@ Partial Public Class frmLANTAZOOrderEdit
             Return True
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
 
@@ -87,7 +87,7 @@ Partial Public Class frmLANTAZOOrderEdit
         Catch ex As Exception
             btnCustSearch.Cursor = Cursors.Arrow
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -128,7 +128,7 @@ Partial Public Class frmLANTAZOOrderEdit
             End Select
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -164,7 +164,7 @@ Partial Public Class frmLANTAZOOrderEdit
             End Select
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -280,7 +280,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
             ' Scanner buttons follow pbln for the scan types their handlers load: Opticon 0, text
             ' file 1, CSV file 2 and CS3070 7. For any other type they stay hidden.
-            If objSettings.intScanType = 0 Or objSettings.intScanType = 1 Or objSettings.intScanType = 2 Or objSettings.intScanType = 7 Then
+            If objSettings.intScanType = clsLANTAZOSettings.enumDeviceConnect.OPTICON Or objSettings.intScanType = clsLANTAZOSettings.enumDeviceConnect.TEXTFILE Or objSettings.intScanType = clsLANTAZOSettings.enumDeviceConnect.CSVFILE Or objSettings.intScanType = clsLANTAZOSettings.enumDeviceConnect.CS3070 Then
                 btnScannerDump.Enabled = pbln
                 btnScannerClear.Enabled = pbln
                 btnScannerDump.Visible = True
@@ -376,7 +376,7 @@ Partial Public Class frmLANTAZOOrderEdit
             Return True
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
     End Function
@@ -505,7 +505,7 @@ Partial Public Class frmLANTAZOOrderEdit
             End Select
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -542,7 +542,7 @@ Partial Public Class frmLANTAZOOrderEdit
             End Select
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -605,7 +605,7 @@ Partial Public Class frmLANTAZOOrderEdit
             End Select
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -636,7 +636,7 @@ Partial Public Class frmLANTAZOOrderEdit
             End Select
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 

@@ -27,7 +27,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
 
     End Sub
@@ -77,7 +77,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -161,7 +161,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
     End Function
@@ -172,7 +172,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
 
     End Sub
@@ -201,7 +201,7 @@ Partial Public Class frmLANTAZOOrderEdit
             strMessage("Company file update failed. " & mstrError, 0)
             objEvents.WriteToLog(eEventID.SystemActivityGeneral, "Summary - Company Update : " & mstrError)
 
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
             Return False
         Finally
 
@@ -223,7 +223,7 @@ Partial Public Class frmLANTAZOOrderEdit
         Catch ex As Exception
 
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
 
         End Try
 
@@ -258,7 +258,7 @@ Partial Public Class frmLANTAZOOrderEdit
             functionReturnValue = False
 
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
 
         Finally
 
@@ -283,7 +283,7 @@ Partial Public Class frmLANTAZOOrderEdit
         Catch ex As Exception
 
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
 
         End Try
 
@@ -326,7 +326,7 @@ Partial Public Class frmLANTAZOOrderEdit
             functionReturnValue = False
 
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
 
         Finally
 
@@ -373,7 +373,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
     End Function
@@ -437,7 +437,7 @@ Partial Public Class frmLANTAZOOrderEdit
         Catch ex As Exception
 
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
 
         End Try
     End Sub
@@ -498,7 +498,7 @@ Partial Public Class frmLANTAZOOrderEdit
         Catch ex As Exception
             PlayBeep()
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
 
@@ -541,7 +541,7 @@ Partial Public Class frmLANTAZOOrderEdit
         Catch ex As Exception
 
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
 
         End Try
     End Sub
@@ -607,7 +607,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
 
@@ -661,7 +661,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
 
@@ -736,7 +736,7 @@ Partial Public Class frmLANTAZOOrderEdit
             Return True
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
     End Function
@@ -746,7 +746,7 @@ Partial Public Class frmLANTAZOOrderEdit
             Return True
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
     End Function
@@ -784,7 +784,7 @@ Partial Public Class frmLANTAZOOrderEdit
         Catch ex As Exception
 
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
 
         End Try
     End Sub
@@ -857,7 +857,7 @@ Partial Public Class frmLANTAZOOrderEdit
         Catch ex As Exception
             PlayBeep()
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
     End Function
@@ -896,7 +896,7 @@ Partial Public Class frmLANTAZOOrderEdit
         Catch ex As Exception
 
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
 
         End Try
     End Sub

@@ -27,7 +27,7 @@ Partial Public Class frmLANTAZOOrderEdit
             End Select
         Catch exc As Exception
             mstrError = exc.Message
-            strMessage(mstrError, MsgBoxStyle.OkCancel)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -41,7 +41,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
         Catch exc As Exception
             mstrError = exc.Message
-            strMessage(mstrError, MsgBoxStyle.OkCancel)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -131,7 +131,7 @@ End_Sub:
 
         Catch exc As Exception
             mstrError = exc.Message
-            strMessage(mstrError, MsgBoxStyle.OkCancel)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -244,7 +244,7 @@ End_Sub:
             dgLines.DataSource = mobjSelItems.dtItems
 
             ' The grid is re-sorted descending on its first column on every refresh.
-            dgLines.Sort(dgLines.Columns(0), System.ComponentModel.ListSortDirection.Descending)
+            dgLines.Sort(dgLines.Columns(enumLineColumns.inteLine), System.ComponentModel.ListSortDirection.Descending)
             dgLines.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
             dgLines.AutoResizeRows(DataGridViewAutoSizeRowsMode.AllCells)
             ' The total label is taken from mobjSelItems, not from the grid cells. UpdatePrices
@@ -348,7 +348,7 @@ End_Sub:
             dgLines.CurrentCell = dgLines.Rows(0).Cells("Item#")
         Catch exc As Exception
             mstrError = exc.Message
-            strMessage(mstrError, MsgBoxStyle.OkCancel)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -378,7 +378,7 @@ End_Sub:
         Catch exc As Exception
             Me.btnItemSearch.Cursor = Cursors.Arrow
             mstrError = exc.Message
-            strMessage(mstrError, MsgBoxStyle.OkCancel)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 #End Region 'End Add Item
@@ -392,14 +392,14 @@ End_Sub:
             ' Types 0 and 7 talk to a device, and 1 and 2 delete a load file. Type 6 only shows a
             ' message.
             Select Case objSettings.intScanType
-                Case 0 : If Clear() = False Then Throw New Exception(mstrError)
+                Case clsLANTAZOSettings.enumDeviceConnect.OPTICON : If Clear() = False Then Throw New Exception(mstrError)
                     ' Resetting the flag lets the next dump load without the reload prompt.
                     mblnAlreadyLoaded = False
 
-                Case 1 : If ClearDataViaText() = False Then Throw New Exception(mstrError)
-                Case 2 : If ClearDataViaCSV() = False Then Throw New Exception(mstrError)
-                Case 6 : MsgBox("Opticon 9728 is not supported in this version. Download version 1.1.38")
-                Case 7 'CS3070
+                Case clsLANTAZOSettings.enumDeviceConnect.TEXTFILE : If ClearDataViaText() = False Then Throw New Exception(mstrError)
+                Case clsLANTAZOSettings.enumDeviceConnect.CSVFILE : If ClearDataViaCSV() = False Then Throw New Exception(mstrError)
+                Case clsLANTAZOSettings.enumDeviceConnect.OPTICON9728 : MsgBox("Opticon 9728 is not supported in this version. Download version 1.1.38")
+                Case clsLANTAZOSettings.enumDeviceConnect.CS3070
                     If ClearCS3070() = False Then Throw New Exception(mstrError)
                     mblnAlreadyLoaded = False
                 Case Else
@@ -412,7 +412,7 @@ End_Sub:
         Catch exc As Exception
             Me.Cursor = Cursors.Arrow
             mstrError = exc.Message
-            strMessage(mstrError, MsgBoxStyle.OkCancel)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
 
     End Sub
@@ -430,7 +430,7 @@ End_Sub:
             lngStatus = clearDevice(intPort)
 
             Select Case lngStatus
-                Case 0
+                Case clsLANTAZOSettings.enumDeviceConnect.OPTICON
                     strMessage("Data clear successfully!")
                 Case 1
                     mstrError = "Could not initialize the device at comm port " & intPort
@@ -449,7 +449,7 @@ End_Sub:
 
         Catch exc As Exception
             mstrError = exc.Message
-            strMessage(mstrError, MsgBoxStyle.OkCancel)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
     End Function
@@ -474,7 +474,7 @@ End_Sub:
 
         Catch exc As Exception
             mstrError = exc.Message
-            strMessage(mstrError, MsgBoxStyle.OkCancel)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
     End Function
@@ -497,7 +497,7 @@ End_Sub:
 
         Catch exc As Exception
             mstrError = exc.Message
-            strMessage(mstrError, MsgBoxStyle.OkCancel)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
     End Function
@@ -512,7 +512,7 @@ End_Sub:
             If mblnLoading <> True Then mblnChanged = True
 
             Select Case objSettings.intScanType
-                Case 0
+                Case clsLANTAZOSettings.enumDeviceConnect.OPTICON
                     If mblnAlreadyLoaded = True Then
                         ' Choosing No or Cancel leaves the Select without loading and shows no
                         ' message.
@@ -531,7 +531,7 @@ End_Sub:
                     ' receive throws before this point.
                     If objSettings.blnClearScanner = True Then
                         If Clear() = False Then
-                            strMessage("Items loaded and scanner could not be cleared.", MsgBoxStyle.OkCancel)
+                            strMessage("Items loaded and scanner could not be cleared.", SELTAVO_MSG_ERR)
                             mblnAlreadyLoaded = True
                         Else
                             strMessage("Items loaded and scanner cleared.")
@@ -541,10 +541,10 @@ End_Sub:
 
                     End If
 
-                Case 1 : If ReceiveDataViaText() = False Then Throw New Exception(mstrError)
-                Case 2 : If ReceiveDataViaCSV() = False Then Throw New Exception(mstrError)
-                Case 6 : MsgBox("Opticon 9728 is not supported in this version. Download version 1.1.38")
-                Case 7 'CS3070
+                Case clsLANTAZOSettings.enumDeviceConnect.TEXTFILE : If ReceiveDataViaText() = False Then Throw New Exception(mstrError)
+                Case clsLANTAZOSettings.enumDeviceConnect.CSVFILE : If ReceiveDataViaCSV() = False Then Throw New Exception(mstrError)
+                Case clsLANTAZOSettings.enumDeviceConnect.OPTICON9728 : MsgBox("Opticon 9728 is not supported in this version. Download version 1.1.38")
+                Case clsLANTAZOSettings.enumDeviceConnect.CS3070
                     If mblnAlreadyLoaded = True Then
                         If MsgBox("Items have already been loaded, would you like to load these items again?", MsgBoxStyle.YesNoCancel, "CALRODOR Express - Load Items Again?") <> MsgBoxResult.Yes Then Exit Select
                     End If
@@ -552,7 +552,7 @@ End_Sub:
 
                     If objSettings.blnClearScanner = True Then
                         If ClearCS3070() = False Then
-                            strMessage("Items loaded and scanner could not be cleared.", MsgBoxStyle.OkCancel)
+                            strMessage("Items loaded and scanner could not be cleared.", SELTAVO_MSG_ERR)
                             mblnAlreadyLoaded = True
                         Else
                             strMessage("Items loaded and scanner cleared.")
@@ -571,7 +571,7 @@ End_Sub:
         Catch exc As Exception
             Me.Cursor = Cursors.Arrow
             mstrError = exc.Message
-            strMessage(mstrError, MsgBoxStyle.OkCancel)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
 
     End Sub
@@ -642,7 +642,7 @@ End_Sub:
 
         Catch exc As Exception
             mstrError = exc.Message
-            strMessage(mstrError, MsgBoxStyle.OkCancel)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
     End Function
@@ -690,7 +690,7 @@ End_Sub:
 
         Catch exc As Exception
             mstrError = exc.Message
-            strMessage(mstrError, MsgBoxStyle.OkCancel)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
     End Function

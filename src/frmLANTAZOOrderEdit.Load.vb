@@ -30,7 +30,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
 
         Try
@@ -62,17 +62,17 @@ Partial Public Class frmLANTAZOOrderEdit
             ' Only a failed item load aborts the form. A warehouse or reason load failure just
             ' sets mstrError, and loading continues with those combos as they are.
             If Not LoadItems() Then
-                If objSettings.blnWriteToLog Then strMessageBox("*** Error Loading- Items", 1)
+                If objSettings.blnWriteToLog Then strMessageBox("*** Error Loading- Items", SELTAVO_MSG_ERR)
                 Throw New Exception(mstrError)
             End If
             If objSettings.blnWriteToLog Then strMessageBox("Loading- Warehouse", 1)
             If Not LoadWarehouseCBO(cboWarehouse) Then
-                If objSettings.blnWriteToLog Then strMessageBox("*** Error Loading- Warehouse", 1)
+                If objSettings.blnWriteToLog Then strMessageBox("*** Error Loading- Warehouse", SELTAVO_MSG_ERR)
                 mstrError = "Could not warehouse."
             End If
             If objSettings.blnWriteToLog Then strMessageBox("Loading- Warehouse", 1)
             If Not LoadReasonsCBO(cboDefReason) Then
-                If objSettings.blnWriteToLog Then strMessageBox("*** Error Loading- reasons", 1)
+                If objSettings.blnWriteToLog Then strMessageBox("*** Error Loading- reasons", SELTAVO_MSG_ERR)
                 mstrError = "Could not reasons."
             End If
 
@@ -95,14 +95,14 @@ Partial Public Class frmLANTAZOOrderEdit
                 Me.Text = "CALRODOR Express - Order Edit"
                 If objSettings.blnWriteToLog Then strMessageBox("Loading- previous order", 1)
                 If Not LoadPreviousOrder() Then
-                    If objSettings.blnWriteToLog Then strMessageBox("*** Error Loading- previous order", 1)
+                    If objSettings.blnWriteToLog Then strMessageBox("*** Error Loading- previous order", SELTAVO_MSG_ERR)
                     Throw New Exception(mstrError)
                 End If
             Else
                 Me.Text = "CALRODOR Express - New Order"
                 If objSettings.blnWriteToLog Then strMessageBox("Loading- new order", 1)
                 If Not LoadNewOrder() Then
-                    If objSettings.blnWriteToLog Then strMessageBox("*** Error Loading- new order", 1)
+                    If objSettings.blnWriteToLog Then strMessageBox("*** Error Loading- new order", SELTAVO_MSG_ERR)
                     Throw New Exception(mstrError)
                 End If
             End If
@@ -112,19 +112,19 @@ Partial Public Class frmLANTAZOOrderEdit
             ' The tabs load in this order. The first one that fails stops the rest, and the form
             ' is not shown.
             If Not LoadCustomerTab() Then
-                If objSettings.blnWriteToLog Then strMessageBox("*** Error Loading- customer tab", 1)
+                If objSettings.blnWriteToLog Then strMessageBox("*** Error Loading- customer tab", SELTAVO_MSG_ERR)
                 Throw New Exception(mstrError)
             End If
             If Not LoadHeaderTab() Then
-                If objSettings.blnWriteToLog Then strMessageBox("*** Error Loading- header tab", 1)
+                If objSettings.blnWriteToLog Then strMessageBox("*** Error Loading- header tab", SELTAVO_MSG_ERR)
                 Throw New Exception(mstrError)
             End If
             If Not LoadLineItemTab() Then
-                If objSettings.blnWriteToLog Then strMessageBox("*** Error Loading- line tab", 1)
+                If objSettings.blnWriteToLog Then strMessageBox("*** Error Loading- line tab", SELTAVO_MSG_ERR)
                 Throw New Exception(mstrError)
             End If
             If Not LoadTotalTab() Then
-                If objSettings.blnWriteToLog Then strMessageBox("*** Error Loading- total tab", 1)
+                If objSettings.blnWriteToLog Then strMessageBox("*** Error Loading- total tab", SELTAVO_MSG_ERR)
                 Throw New Exception(mstrError)
             End If
 
@@ -214,7 +214,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
 
     End Sub
@@ -303,7 +303,7 @@ Partial Public Class frmLANTAZOOrderEdit
         Catch ex As Exception
 
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
 
         End Try
@@ -339,7 +339,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -406,7 +406,7 @@ Partial Public Class frmLANTAZOOrderEdit
         Catch ex As Exception
 
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
 
         End Try
@@ -437,7 +437,7 @@ Partial Public Class frmLANTAZOOrderEdit
         Catch ex As Exception
 
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
 
         End Try
@@ -501,7 +501,7 @@ Partial Public Class frmLANTAZOOrderEdit
         Catch ex As Exception
 
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
             Return False
 
         End Try
@@ -594,7 +594,7 @@ Partial Public Class frmLANTAZOOrderEdit
         Catch ex As Exception
 
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
 
         End Try
@@ -686,7 +686,7 @@ Partial Public Class frmLANTAZOOrderEdit
         Catch ex As Exception
 
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
 
         End Try

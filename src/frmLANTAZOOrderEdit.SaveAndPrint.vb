@@ -199,7 +199,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
 
@@ -222,7 +222,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
             btnSave.Cursor = Cursors.Arrow
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
 
         End Try
     End Sub
@@ -305,7 +305,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
 
@@ -388,7 +388,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
 
@@ -453,7 +453,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -580,7 +580,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
 
@@ -750,16 +750,16 @@ Partial Public Class frmLANTAZOOrderEdit
 
                 ' A DBNull cell cannot convert to the String parameter under Option Strict Off.
                 ' That row throws, and printing stops with the error shown by the catch below.
-                mstrItemNo = FormatFixedLenString(objLine.Cells(2).Value, 12)
-                mstrDesc = FormatFixedLenString(objLine.Cells(6).Value, 70)
+                mstrItemNo = FormatFixedLenString(objLine.Cells(enumLineColumns.inteItem).Value, 12)
+                mstrDesc = FormatFixedLenString(objLine.Cells(enumLineColumns.inteItemDesc).Value, 70)
                 ' A unit of "0" prints blank; any other unit is prefixed with "U", so "2" prints
                 ' "U2".
-                If objLine.Cells(3).Value = "0" Then
+                If objLine.Cells(enumLineColumns.inteUnit).Value = "0" Then
                     mstrUnit = FormatFixedLenString(" ", 12)
                 Else
-                    mstrUnit = FormatFixedLenString("U" & objLine.Cells(3).Value, 12)
+                    mstrUnit = FormatFixedLenString("U" & objLine.Cells(enumLineColumns.inteUnit).Value, 12)
                 End If
-                mstrQty = FormatFixedLenString(objLine.Cells(4).Value, 10)
+                mstrQty = FormatFixedLenString(objLine.Cells(enumLineColumns.inteQty).Value, 10)
 
                 objSettings.SetText(mstrItemNo, intPage, intX, sngY, intWidth, objSettings.objPDF.objFont.Height, "L")
                 objSettings.SetText(mstrDesc, intPage, intDX, sngY, intWidth1, objSettings.objPDF.objFont.Height, "L")
@@ -776,7 +776,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
 

@@ -42,7 +42,7 @@ Partial Public Class frmLANTAZOOrderEdit
         Catch ex As Exception
             mstrError = ex.Message
 
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
 
             Return False
         End Try
@@ -75,7 +75,7 @@ Partial Public Class frmLANTAZOOrderEdit
         Catch ex As Exception
             mstrError = ex.Message
 
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
 
             Return False
         End Try
@@ -99,7 +99,7 @@ Partial Public Class frmLANTAZOOrderEdit
         Catch ex As Exception
             mstrError = ex.Message
 
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
 
             Return False
         End Try
@@ -128,8 +128,8 @@ Partial Public Class frmLANTAZOOrderEdit
                     Exit Sub
                 End If
 
-                mstrSelItemNo = dgLines.Rows(hit.RowIndex).Cells(2).Value
-                mstrSelUnit = dgLines.Rows(hit.RowIndex).Cells(3).Value
+                mstrSelItemNo = dgLines.Rows(hit.RowIndex).Cells(enumLineColumns.inteItem).Value
+                mstrSelUnit = dgLines.Rows(hit.RowIndex).Cells(enumLineColumns.inteUnit).Value
                 mintSelItemRow = hit.RowIndex
                 mintSelItemCol = hit.ColumnIndex
 
@@ -142,7 +142,7 @@ Partial Public Class frmLANTAZOOrderEdit
         Catch ex As Exception
             mstrError = ex.Message
 
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
 
         End Try
 
@@ -173,7 +173,7 @@ Partial Public Class frmLANTAZOOrderEdit
         Catch ex As Exception
             mstrError = ex.Message
 
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
 
         End Try
 
@@ -224,7 +224,7 @@ Partial Public Class frmLANTAZOOrderEdit
         Catch ex As Exception
             mstrError = ex.Message
 
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
 
         End Try
 
@@ -250,7 +250,7 @@ Partial Public Class frmLANTAZOOrderEdit
         Catch ex As Exception
             mstrError = ex.Message
 
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
 
         End Try
 

@@ -24,7 +24,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -36,7 +36,7 @@ Partial Public Class frmLANTAZOOrderEdit
         Catch ex As Exception
             btnSave.Cursor = Cursors.Arrow
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -57,7 +57,7 @@ Partial Public Class frmLANTAZOOrderEdit
         Catch ex As Exception
             btnSave.Cursor = Cursors.Arrow
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
             Return False
         End Try
     End Function
@@ -150,7 +150,7 @@ Partial Public Class frmLANTAZOOrderEdit
         Catch ex As Exception
             Me.Cursor = Cursors.Arrow
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -184,7 +184,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -203,7 +203,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 

@@ -18,7 +18,7 @@ Public Class frmLANTAZOPrintLabels
         Catch ex As Exception
             mstrError = ex.Message
             ' A tablet setup failure is only reported here, and the dialog still opens.
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
 
         Try
@@ -57,7 +57,7 @@ Public Class frmLANTAZOPrintLabels
         Catch ex As Exception
             Me.Cursor = Cursors.Arrow
             mstrError = ex.Message
-            strMessage(mstrError, 1)
+            strMessage(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
     Private Sub btnHelp_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnHelp.MouseHover
@@ -121,7 +121,7 @@ Public Class frmLANTAZOPrintLabels
             End If
         Catch ex As Exception
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 
@@ -137,7 +137,7 @@ Public Class frmLANTAZOPrintLabels
 
         Catch ex As Exception
             mstrError = ex.Message
-            strMessageBox(mstrError, 1)
+            strMessageBox(mstrError, SELTAVO_MSG_ERR)
         End Try
     End Sub
 

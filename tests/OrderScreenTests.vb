@@ -483,7 +483,7 @@ Public Class OrderScreenTests
                               TypeCustomer(f, "123")
                               f.btnScannerDump.PerformClick()
                               f.btnScannerClear.PerformClick()
-                              objSettings.intScanType = 2
+                              objSettings.intScanType = clsLANTAZOSettings.enumDeviceConnect.CSVFILE
                               f.btnScannerDump.PerformClick()
                               f.btnScannerClear.PerformClick()
                               strLines = Lines(f) & " " & String.Join(",", f.dgLines.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("Item").Value).OrderBy(Function(d) d))
@@ -532,7 +532,7 @@ Public Class OrderScreenTests
 
     <Fact>
     Public Sub ScansBecomeLinesThenTheReceiptAndTheDeviceHistoryShowThem()
-        objSettings.intScanType = 0
+        objSettings.intScanType = clsLANTAZOSettings.enumDeviceConnect.OPTICON
         objSettings.strColDevPort = "5"
         objSettings.blnEnableOrderPrinting = True
         ' 000042 (UPC) in unit 2, 3+2 of it; 000043 (UPC) once; 000042 (Code 39) 4 in its selling
