@@ -66,12 +66,10 @@ Public Class clsLANTAZOCustHistory
     Private Function LoadDataTable() As Boolean
         Try
             Dim drNR As DataRow
-            Dim strSavedFolder As String
             Dim DirInfo1 As DirectoryInfo
             Dim objFiles() As FileInfo
             Dim intCnt As Integer
             Dim intCol As Integer
-            Dim objOrders As New clsLANTAZOOrders
 
             If Not System.IO.Directory.Exists(objSettings.strLocalSavePath) Then
                 System.IO.Directory.CreateDirectory(objSettings.strLocalSavePath)

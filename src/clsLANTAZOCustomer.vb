@@ -43,7 +43,7 @@ Public Class clsLANTAZOCustomer
         Try
             Dim sr As StreamReader
             Dim intStartingPosition As Integer = 0
-            Dim strTempString As String = ""
+            Dim strLine As String = ""
             Dim strTemp As String = ""
 
             ' The path is taken from settings only on the first call and reused afterwards.
@@ -53,10 +53,10 @@ Public Class clsLANTAZOCustomer
             sr = File.OpenText(mstrPathFile)
             Do While sr.Peek() <> -1
                 intStartingPosition = 0
-                strTempString = sr.ReadLine()
+                strLine = sr.ReadLine()
 
                 Try
-                    strTemp = strTempString.Substring(intStartingPosition, mintTopicLength)
+                    strTemp = strLine.Substring(intStartingPosition, mintTopicLength)
                     ' Substring already returns exactly the field width, so PadLeft changes
                     ' nothing on a successful read.
                     mstrTopic = strTemp.PadLeft(mintTopicLength)
@@ -73,71 +73,71 @@ Public Class clsLANTAZOCustomer
 
                 Try
                     intStartingPosition = intStartingPosition + mintTopicLength
-                    strTemp = strTempString.Substring(intStartingPosition, mintCustNumberLength)
+                    strTemp = strLine.Substring(intStartingPosition, mintCustNumberLength)
                     mstrCustNumber = strTemp.PadLeft(mintCustNumberLength)
                 Catch exStringOverflow As Exception
                     'save what we got and move on
-                    mstrCustNumber = Mid(strTempString, intStartingPosition + 1).PadLeft(mintCustNumberLength)
+                    mstrCustNumber = Mid(strLine, intStartingPosition + 1).PadLeft(mintCustNumberLength)
                 End Try
 
 
                 Try
                     intStartingPosition = intStartingPosition + mintCustNumberLength
-                    strTemp = strTempString.Substring(intStartingPosition, mintCustomerLength)
+                    strTemp = strLine.Substring(intStartingPosition, mintCustomerLength)
                     mstrCustomer = strTemp.PadLeft(mintCustomerLength)
                 Catch exStringOverflow As Exception
                     'save what we got and move on
-                    mstrCustomer = Mid(strTempString, intStartingPosition + 1).PadLeft(mintCustomerLength)
+                    mstrCustomer = Mid(strLine, intStartingPosition + 1).PadLeft(mintCustomerLength)
                 End Try
 
 
                 Try
                     intStartingPosition = intStartingPosition + mintCustomerLength
-                    strTemp = strTempString.Substring(intStartingPosition, mintAddress1Length)
+                    strTemp = strLine.Substring(intStartingPosition, mintAddress1Length)
                     mstrAddress1 = strTemp.PadLeft(mintAddress1Length)
                 Catch exStringOverflow As Exception
                     'save what we got and move on
-                    mstrAddress1 = Mid(strTempString, intStartingPosition + 1).PadLeft(mintAddress1Length)
+                    mstrAddress1 = Mid(strLine, intStartingPosition + 1).PadLeft(mintAddress1Length)
                 End Try
 
 
                 Try
                     intStartingPosition = intStartingPosition + mintAddress1Length
-                    strTemp = strTempString.Substring(intStartingPosition, mintCityLength)
+                    strTemp = strLine.Substring(intStartingPosition, mintCityLength)
                     mstrCity = strTemp.PadLeft(mintCityLength)
                 Catch exStringOverflow As Exception
                     'save what we got and move on
-                    mstrCity = Mid(strTempString, intStartingPosition + 1).PadLeft(mintCityLength)
+                    mstrCity = Mid(strLine, intStartingPosition + 1).PadLeft(mintCityLength)
                 End Try
 
 
                 Try
                     intStartingPosition = intStartingPosition + mintCityLength
-                    strTemp = strTempString.Substring(intStartingPosition, mintStateLength)
+                    strTemp = strLine.Substring(intStartingPosition, mintStateLength)
                     mstrState = strTemp.PadLeft(mintStateLength)
                 Catch exStringOverflow As Exception
                     'save what we got and move on
-                    mstrState = Mid(strTempString, intStartingPosition + 1).PadLeft(mintStateLength)
+                    mstrState = Mid(strLine, intStartingPosition + 1).PadLeft(mintStateLength)
                 End Try
 
 
                 Try
                     intStartingPosition = intStartingPosition + mintStateLength
-                    strTemp = strTempString.Substring(intStartingPosition, mintBranchCodeLength)
+                    strTemp = strLine.Substring(intStartingPosition, mintBranchCodeLength)
                     mstrBranchCode = strTemp.PadLeft(mintBranchCodeLength)
                 Catch exStringOverflow As Exception
                     'save what we got and move on
-                    mstrBranchCode = Mid(strTempString, intStartingPosition + 1).PadLeft(mintBranchCodeLength)
+                    mstrBranchCode = Mid(strLine, intStartingPosition + 1).PadLeft(mintBranchCodeLength)
                 End Try
 
 
                 Try
                     intStartingPosition = intStartingPosition + mintBranchCodeLength
-                    strTemp = strTempString.Substring(intStartingPosition, mintSlsmnNoLength)
+                    strTemp = strLine.Substring(intStartingPosition, mintSlsmnNoLength)
                     mstrSlsmnNo = strTemp.PadLeft(mintSlsmnNoLength)
                 Catch exStringOverflow As Exception
                     'save what we got and move on
-                    mstrSlsmnNo = Mid(strTempString, intStartingPosition + 1).PadLeft(mintSlsmnNoLength)
+                    mstrSlsmnNo = Mid(strLine, intStartingPosition + 1).PadLeft(mintSlsmnNoLength)
                 End Try
 
 

@@ -33,9 +33,6 @@ Public Class clsLANTAZOOrderLines
     End Sub
 End Class
 
-Public Class clsLANTAZOOrders
-End Class
-
 ''' <summary>
 ''' An order file (.ORD). Its name: status X, H or S, customer 6, order number 6, type letter,
 ''' lines 3, pieces 5, zero-filled, e.g. "X000123000045O00300012.ORD". Its records, fixed width:

@@ -91,8 +91,8 @@ Public Class clsLANTAZOPrice
 
     Public Function getObjects(ByVal pstrPathFile As String) As Boolean
         Try
-            Dim stlrPrices As IO.StreamReader = New IO.StreamReader(pstrPathFile)
-            Dim strLine As String = stlrPrices.ReadLine
+            Dim srPrices As IO.StreamReader = New IO.StreamReader(pstrPathFile)
+            Dim strLine As String = srPrices.ReadLine
             ' An empty file leaves strLine Nothing, so this Split throws and the method returns
             ' False.
             Dim strFields() As String = strLine.Split(",")
@@ -157,10 +157,10 @@ Public Class clsLANTAZOPrice
 
                 Add(objPriceLine)
 
-                strLine = stlrPrices.ReadLine
+                strLine = srPrices.ReadLine
             End While
 
-            stlrPrices.Close()
+            srPrices.Close()
             Return True
         Catch ex As Exception
             ' This replaces any messages collected by Add and leaves mblnError unchanged.

@@ -275,7 +275,7 @@ Public Class clsLANTAZOSelItem
             mstrWarehouseCode = pobjSrcItem.strWarehouseCode
             mstrItemNumber = pobjSrcItem.strItemNum
             ' Unit "0" matches no single unit, so pricing falls back to the sales single unit.
-            mstrUnit = CType(0, String)
+            mstrUnit = "0"
             mstrItemDesc = pobjSrcItem.strItemDesc
             'this is a new item
             mblnNewItem = True

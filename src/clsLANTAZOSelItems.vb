@@ -10,13 +10,13 @@ Public Class clsLANTAZOSelItems
     ''' and the table is built by walking these names in order.
     ''' </summary>
     Private mstrDTColumns As String = "Line,Whse,Item#,Unit,Qty,UM,Item,Price,UP,Extended,CR"
-    Private mstrDTColumn() As String = mstrDTColumns.Split(CChar(","))
+    Private mstrDTColumn() As String = mstrDTColumns.Split(","c)
     ''' <summary>
     ''' Only the warehouse (6) and item (6) widths are read, to pad lookup keys so they match stored
     ''' values.
     ''' </summary>
     Private mstrDTColumnLengths As String = "3,6,6,1,3,3,35,5,5,5,6"
-    Private mstrDTColumnLength() As String = mstrDTColumnLengths.Split(CChar(","))
+    Private mstrDTColumnLength() As String = mstrDTColumnLengths.Split(","c)
     Private mdtItems As DataTable
     Private mstrCustNum As String = ""
 
@@ -248,7 +248,7 @@ Public Class clsLANTAZOSelItems
             Dim objRow As DataRow
             objItem.strCustNum = pobj.strCustNum
             objRow = mdtItems.NewRow
-            objRow(enumDTColumns.inteColLine) = getLastLineNumber()
+            objRow(enumDTColumns.inteColLine) = getNextLineNumber()
             objRow(enumDTColumns.inteColWhseCd) = pobj.strWarehouseCode
             objRow(enumDTColumns.inteColItem) = pobj.strItemNum
             objRow(enumDTColumns.inteColUnit) = pobj.strUnit
@@ -316,7 +316,7 @@ Public Class clsLANTAZOSelItems
             Dim objRow As DataRow
             objItem.strCustNum = mstrCustNum
             objRow = mdtItems.NewRow
-            objRow(enumDTColumns.inteColLine) = getLastLineNumber()
+            objRow(enumDTColumns.inteColLine) = getNextLineNumber()
             objRow(enumDTColumns.inteColWhseCd) = pobj.strWarehouseCode
             objRow(enumDTColumns.inteColItem) = pobj.strItemNum
             objRow(enumDTColumns.inteColUnit) = pstrUnit
@@ -357,15 +357,15 @@ Public Class clsLANTAZOSelItems
         End Try
     End Function
 
-    Private Function getLastLineNumber() As Integer
+    Private Function getNextLineNumber() As Integer
         Try
-            Dim intRow As Integer = 1
+            Dim intLineNum As Integer = 1
             If mdtItems.Rows.Count > 0 Then
-                intRow = CInt(mdtItems.Rows(mdtItems.Rows.Count - 1).Item(enumDTColumns.inteColLine) + 1)
+                intLineNum = CInt(mdtItems.Rows(mdtItems.Rows.Count - 1).Item(enumDTColumns.inteColLine) + 1)
             Else
-                intRow = 1
+                intLineNum = 1
             End If
-            Return intRow
+            Return intLineNum
         Catch ex As Exception
             mstrError = ex.Message
             Return 1
@@ -380,7 +380,7 @@ Public Class clsLANTAZOSelItems
             Dim objItem As New clsLANTAZOSelItem
             Dim objRow As DataRow
             objRow = mdtItems.NewRow
-            objRow(enumDTColumns.inteColLine) = getLastLineNumber()
+            objRow(enumDTColumns.inteColLine) = getNextLineNumber()
             ' The warehouse is stored unpadded, unlike the padded keys the update methods build
             ' first.
             objRow(enumDTColumns.inteColWhseCd) = modLANTAZOGlobals.objSettings.strDefaultWarehouse
@@ -586,7 +586,7 @@ Public Class clsLANTAZOSelItems
 
             Dim strKey(2) As String
             Dim objRow As DataRow
-            Dim objRow2 As DataRow
+            Dim objOldUnitRow As DataRow
             Dim sngExtended As Single
             Dim strItemDesc As String = ""
             Dim intLineNum As Integer = 0
@@ -597,10 +597,10 @@ Public Class clsLANTAZOSelItems
                 strKey(0) = modLANTAZOGlobals.objSettings.strDefaultWarehouse.PadRight(CInt(Val(mstrDTColumnLength(enumDTColumns.inteColWhseCd))))
                 strKey(1) = pstrItemNum.PadLeft(CInt(Val(mstrDTColumnLength(enumDTColumns.inteColItem))), CChar("0"))
                 strKey(2) = pstrOldUnit
-                objRow2 = mdtItems.Rows.Find(strKey)
-                strItemDesc = CStr(objRow2.Item(enumDTColumns.inteColItemDesc))
-                intLineNum = CInt(objRow2.Item(enumDTColumns.inteColLine))
-                objRow2.Delete()
+                objOldUnitRow = mdtItems.Rows.Find(strKey)
+                strItemDesc = CStr(objOldUnitRow.Item(enumDTColumns.inteColItemDesc))
+                intLineNum = CInt(objOldUnitRow.Item(enumDTColumns.inteColLine))
+                objOldUnitRow.Delete()
             End If
             sngExtended = 0
 
@@ -614,7 +614,7 @@ Public Class clsLANTAZOSelItems
                 objRow = mdtItems.NewRow
                 ' The line number comes from the removed old-unit row when there was one;
                 ' otherwise it follows the last line.
-                If intLineNum = 0 Then intLineNum = getLastLineNumber()
+                If intLineNum = 0 Then intLineNum = getNextLineNumber()
                 objRow.Item(enumDTColumns.inteColLine) = intLineNum
                 objRow.Item(enumDTColumns.inteColWhseCd) = strKey(0)
                 objRow.Item(enumDTColumns.inteColItem) = strKey(1)

@@ -73,12 +73,12 @@ Partial Public Class clsLANTAZOSettings
     Public Function ExportToPDF(ByVal pstrPath As String) As Boolean
         Try
             Using objDoc As New PdfDocument
-                For Each objItems As List(Of clsPDFItem) In objPDFData.objPages
+                For Each objPageItems As List(Of clsPDFItem) In objPDFData.objPages
                     Dim objPage As PdfPage = objDoc.AddPage()
                     objPage.Width = objPDF.sngPageWidth
                     objPage.Height = objPDF.sngPageHeight
                     Using objGfx As XGraphics = XGraphics.FromPdfPage(objPage)
-                        For Each objItem As clsPDFItem In objItems
+                        For Each objItem As clsPDFItem In objPageItems
                             Dim objColor As XColor = XColor.FromArgb(objItem.objColor.ToArgb)
                             If objItem.strText Is Nothing Then
                                 objGfx.DrawLine(New XPen(objColor), objItem.sngX, objItem.sngY, objItem.sngX2, objItem.sngY2)

@@ -16,7 +16,7 @@ Partial Public Class clsLANTAZOSettings
         CS3070 = 7
     End Enum
 
-    ' Not saved: the key itself, the last error and message, and the import flags.
+    ' Not saved: the key itself, the last error and message, the import flags and the admin mode.
     Private Shared mstrNotSaved As String = ",strRegistryKey,strError,strMessage,mblnItemFileUpdated,mblnUPCFileUpdated,blnAdminMode,"
     Public strRegistryKey As String = "Software\DAC Express"
     Public strError As String = ""

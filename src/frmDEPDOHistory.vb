@@ -58,8 +58,8 @@ Public Class frmDEPDOHistory
             Dim objRow As DataRow
             Dim intHeaderCount As Integer
 
-            ' The file name is joined to the configured office path with a backslash. A missing
-            ' file throws, and LoadItems returns False.
+            ' The file name is joined to the configured office path with the system's separator. A
+            ' missing file throws, and LoadItems returns False.
             Dim MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser( _
                 gobjSettings.strCALRODOROfficePath & IO.Path.DirectorySeparatorChar & mstrFile)
             MyReader.TextFieldType = FieldType.Delimited
@@ -531,9 +531,7 @@ Public Class frmDEPDOHistory
     ''' the "Error : " prefix.
     ''' </summary>
     Private Sub strMessage(ByVal pstrMessage As String, Optional ByVal pintColor As Integer = 0)
-        Dim objColor As Color = Drawing.Color.Black
         If pintColor > 0 Then
-            objColor = Drawing.Color.Red
             If pstrMessage.Trim.Length > 0 Then
                 lblMessage.Text = "Error : " & pstrMessage
             End If
@@ -543,7 +541,6 @@ Public Class frmDEPDOHistory
     End Sub
 
     Private Sub strMessageBox(ByVal pstrMessage As String, Optional ByVal pintColor As Integer = 0)
-        Dim objColor As Color = Drawing.Color.Black
         ' Blank text returns before either the label or the message box is touched.
         If pstrMessage.Trim.Length = 0 Then
             Exit Sub

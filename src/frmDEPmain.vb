@@ -151,12 +151,12 @@ Public Class frmDEPmain
             'Files section----------
             'Update date of files
             Try
-                Dim objFileInfo1 As New FileInfo(objSettings.strItemPathFile)
+                Dim objItemFile As New FileInfo(objSettings.strItemPathFile)
                 ' A file counts as current only when its last write falls on today's date. A file
                 ' written late yesterday is still shown red and downloaded again.
-                If objFileInfo1.Exists = True Then
-                    lblItemDate.Text = objFileInfo1.LastWriteTime.ToString
-                    dteItemFile = objFileInfo1.LastWriteTime.Date
+                If objItemFile.Exists = True Then
+                    lblItemDate.Text = objItemFile.LastWriteTime.ToString
+                    dteItemFile = objItemFile.LastWriteTime.Date
                     If dteItemFile = Today.Date Then blnGetItems = False
 
                 Else
@@ -171,10 +171,10 @@ Public Class frmDEPmain
             End Try
 
             Try
-                Dim objFileInfo2 As New FileInfo(objSettings.strCustomerPathFile)
-                If objFileInfo2.Exists Then
-                    lblCustDate.Text = objFileInfo2.LastWriteTime.ToString
-                    dteCustFile = objFileInfo2.LastWriteTime.Date
+                Dim objCustFile As New FileInfo(objSettings.strCustomerPathFile)
+                If objCustFile.Exists Then
+                    lblCustDate.Text = objCustFile.LastWriteTime.ToString
+                    dteCustFile = objCustFile.LastWriteTime.Date
                     If dteCustFile = Today.Date Then blnGetCusts = False
                 Else
                     lblCustDate.Text = "Never"
@@ -186,10 +186,10 @@ Public Class frmDEPmain
             End Try
 
             Try
-                Dim objFileInfo3 As New FileInfo(objSettings.strUPCPathFile)
-                If objFileInfo3.Exists Then
-                    lblUPCDate.Text = objFileInfo3.LastWriteTime.ToString
-                    dteUPCFile = objFileInfo3.LastWriteTime.Date
+                Dim objUPCFile As New FileInfo(objSettings.strUPCPathFile)
+                If objUPCFile.Exists Then
+                    lblUPCDate.Text = objUPCFile.LastWriteTime.ToString
+                    dteUPCFile = objUPCFile.LastWriteTime.Date
                     If dteUPCFile = Today.Date Then blnGetScans = False
                 Else
                     lblUPCDate.Text = "Never"
@@ -201,10 +201,10 @@ Public Class frmDEPmain
             End Try
 
             Try
-                Dim objFileInfo4 As New FileInfo(objSettings.strPricePathFile)
-                If objFileInfo4.Exists Then
-                    lblPriceDate.Text = objFileInfo4.LastWriteTime.ToString
-                    dtePriceFile = objFileInfo4.LastWriteTime.Date
+                Dim objPriceFile As New FileInfo(objSettings.strPricePathFile)
+                If objPriceFile.Exists Then
+                    lblPriceDate.Text = objPriceFile.LastWriteTime.ToString
+                    dtePriceFile = objPriceFile.LastWriteTime.Date
                     If dtePriceFile = Today.Date Then blnGetPrice = False
                 Else
                     lblPriceDate.Text = "Never"
@@ -295,14 +295,14 @@ Public Class frmDEPmain
     Private Sub btnNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNew.Click
         Try
             strMessage("")
-            Dim objEditCust As New frmLANTAZOOrderEdit
+            Dim objOrderEdit As New frmLANTAZOOrderEdit
             'Call the dialog_load so we can manipulate from start
             ' (if we use cutomer/order, then we are in Edit mode)
             mstrSelOrderNo = ""
             ' Both are cleared so a previously selected order is not passed on. Empty values open
             ' the dialog for a new order.
             mstrSelOrderFilename = ""
-            objEditCust.Dialog_Load(mstrSelOrderNo, mstrSelOrderFilename)
+            objOrderEdit.Dialog_Load(mstrSelOrderNo, mstrSelOrderFilename)
             If LoadGrid() = False Then Throw New Exception(mstrError)
         Catch exError As Exception
             mstrError = exError.Message
@@ -332,14 +332,14 @@ Public Class frmDEPmain
                 dgOrders.Rows.Add(aryAllFiles.Count)
 
                 Try
-                    For Each FileInfo As System.IO.FileInfo In objDir.GetFiles("*.ORD")
-                        Dim objRow As New DataGridViewRow
+                    For Each objFile As System.IO.FileInfo In objDir.GetFiles("*.ORD")
+                        Dim objRow As DataGridViewRow
                         objRow = Me.dgOrders.Rows.Item(intNo)
                         objRow.Height = 44
                         ' An order's state is carried in its file name. A leading "X" marks it for
                         ' sending and shows ticked (True) in the Select column. Any other first
                         ' letter, such as the "H" from HoldOrder, shows unticked.
-                        If FileInfo.Name.Substring(0, 1) = "X" Then
+                        If objFile.Name.Substring(0, 1) = "X" Then
                             objRow.Cells(enumGridColumns.inteColSelect).Value = True
                         Else
                             objRow.Cells(enumGridColumns.inteColSelect).Value = False
@@ -349,15 +349,15 @@ Public Class frmDEPmain
                         ' 13 type, 14-16 lines, 17-21 quantity. For example
                         ' "X000123000045A00300012.ORD" gives customer 000123, seq 000045, type A,
                         ' 003 lines and quantity 00012.
-                        objRow.Cells(enumGridColumns.inteColCustNo).Value = FileInfo.Name.Substring(1, 6)
+                        objRow.Cells(enumGridColumns.inteColCustNo).Value = objFile.Name.Substring(1, 6)
                         'See if the customer has changed
-                        If strCustomer <> FileInfo.Name.Substring(1, 6) _
+                        If strCustomer <> objFile.Name.Substring(1, 6) _
                             Then
                             ' The lookup runs only when the customer number differs from the
                             ' previous file, so consecutive files for one customer reuse the same
                             ' clsLANTAZOCustomer.
-                            objCust = gobjSettings.objCusts.FindCustomer(FileInfo.Name.Substring(1, 6))
-                            strCustomer = (FileInfo.Name.Substring(1, 6))
+                            objCust = gobjSettings.objCusts.FindCustomer(objFile.Name.Substring(1, 6))
+                            strCustomer = (objFile.Name.Substring(1, 6))
                         End If
                         ' An empty customer name means the customer was not found in the loaded
                         ' list, so the row shows "Not Loaded" instead.
@@ -368,12 +368,12 @@ Public Class frmDEPmain
                             objRow.Cells(enumGridColumns.inteColCustomer).Value = "Not Loaded"
                         End If
 
-                        objRow.Cells(enumGridColumns.inteColOrderNo).Value = FileInfo.Name.Substring(7, 6)
-                        objRow.Cells(enumGridColumns.inteColOrdered).Value = FileInfo.CreationTime
-                        objRow.Cells(enumGridColumns.inteColType).Value = FileInfo.Name.Substring(13, 1)
-                        objRow.Cells(enumGridColumns.inteColLines).Value = FileInfo.Name.Substring(14, 3)
-                        objRow.Cells(enumGridColumns.inteColQty).Value = FileInfo.Name.Substring(17, 5)
-                        objRow.Cells(enumGridColumns.inteColFilename).Value = FileInfo.Name
+                        objRow.Cells(enumGridColumns.inteColOrderNo).Value = objFile.Name.Substring(7, 6)
+                        objRow.Cells(enumGridColumns.inteColOrdered).Value = objFile.CreationTime
+                        objRow.Cells(enumGridColumns.inteColType).Value = objFile.Name.Substring(13, 1)
+                        objRow.Cells(enumGridColumns.inteColLines).Value = objFile.Name.Substring(14, 3)
+                        objRow.Cells(enumGridColumns.inteColQty).Value = objFile.Name.Substring(17, 5)
+                        objRow.Cells(enumGridColumns.inteColFilename).Value = objFile.Name
                         intNo += 1
                     Next
                 Catch exError As Exception
@@ -761,11 +761,11 @@ ExitExport:
         End Try
     End Function
 
-    Private Sub DisplayCnnStatus(ByVal pbln As Boolean)
+    Private Sub DisplayCnnStatus(ByVal pblnOnline As Boolean)
         Try
             ' Both pictures sit at the same spot. Exactly one is visible at a time.
-            picCnnOnline.Visible = pbln
-            picCnnOffline.Visible = Not pbln
+            picCnnOnline.Visible = pblnOnline
+            picCnnOffline.Visible = Not pblnOnline
 
         Catch exError As Exception
             mstrError = exError.Message
@@ -831,9 +831,9 @@ ExitExport:
 
             'Need to get time stamp for the file for display and diff comparison
             Try
-                Dim objFileInfo1 As New FileInfo(objSettings.strItemPathFile)
+                Dim objItemFile As New FileInfo(objSettings.strItemPathFile)
 
-                lblItemDate.Text = objFileInfo1.LastWriteTime.ToString
+                lblItemDate.Text = objItemFile.LastWriteTime.ToString
                 lblItemCnt.Text = objSettings.objItems.intCount
                 DisplayCnnStatus(True)
             Catch exError As Exception
@@ -871,8 +871,8 @@ ExitExport:
             If objSettings.ImportUPCFile(mblnDebug) = False Then Throw New Exception(objSettings.strError)
             'Need to get time stamp for the file for display and diff comparison
             Try
-                Dim objFileInfo4 As New FileInfo(objSettings.strUPCPathFile)
-                lblUPCDate.Text = objFileInfo4.LastWriteTime.ToString
+                Dim objUPCFile As New FileInfo(objSettings.strUPCPathFile)
+                lblUPCDate.Text = objUPCFile.LastWriteTime.ToString
                 lblScanCnt.Text = objSettings.objScans.Count
                 DisplayCnnStatus(True)
             Catch exError As Exception
@@ -905,8 +905,8 @@ ExitExport:
 
             If objSettings.ImportPriceFile(mblnDebug) = False Then Throw New Exception(objSettings.strError)
             Try
-                Dim objFileInfo4 As New FileInfo(objSettings.strPricePathFile)
-                lblPriceDate.Text = objFileInfo4.LastWriteTime.ToString
+                Dim objPriceFile As New FileInfo(objSettings.strPricePathFile)
+                lblPriceDate.Text = objPriceFile.LastWriteTime.ToString
                 lblPriceCnt.Text = objSettings.objPrice.Count
                 DisplayCnnStatus(True)
             Catch exError As Exception
@@ -943,9 +943,9 @@ ExitExport:
 
             'Need to get time stamp for the file for display
             Try
-                Dim objFileInfo1 As New FileInfo(objSettings.strCustomerPathFile)
+                Dim objCustFile As New FileInfo(objSettings.strCustomerPathFile)
 
-                lblCustDate.Text = objFileInfo1.LastWriteTime.ToString
+                lblCustDate.Text = objCustFile.LastWriteTime.ToString
                 lblCustCnt.Text = objSettings.objCusts.Count
                 DisplayCnnStatus(True)
             Catch exError As Exception
@@ -986,11 +986,9 @@ ExitExport:
     End Sub
 
     Private Sub strMessage(ByVal pstrMessage As String, Optional ByVal pintColor As Integer = 0)
-        Dim lngColor As Color = Color.Black
         ' Any pintColor above 0 marks an error. Blank messages add nothing to the log, so the
         ' strMessage("") calls leave the log unchanged.
         If pintColor > 0 Then
-            lngColor = Color.Red
             'Add the error to the log
             If pstrMessage.Trim.Length > 0 Then
                 Try
@@ -1011,7 +1009,6 @@ ExitExport:
     End Sub
 
     Private Sub strMessageBox(ByVal pstrMessage As String, Optional ByVal pintColor As Integer = 0)
-        Dim lngColor As Color = Color.Black
 
         ' An empty message shows no box and writes nothing, so callers can pass error text that
         ' may be blank.

@@ -556,10 +556,8 @@ Public Class frmLANTAZO10key
     ''' place.
     ''' </summary>
     Private Sub strMessage(ByVal pstrMessage As String, Optional ByVal pintColor As Integer = 0)
-        Dim mnuColor As System.Drawing.Color = Color.Black
 
         If pintColor > 0 Then
-            mnuColor = Color.Red
             If pstrMessage.Trim.Length > 0 Then
                 lblMessage.Text = "Error : " & pstrMessage
             End If
@@ -571,7 +569,6 @@ Public Class frmLANTAZO10key
         End If
     End Sub
     Private Sub strMessageBox(ByVal pstrMessage As String, Optional ByVal pintColor As Integer = 0)
-        Dim mnuColor As System.Drawing.Color = Color.Black
 
         ' A blank message returns before anything is shown, so no empty dialog appears.
         If pstrMessage.Trim.Length = 0 Then Exit Sub

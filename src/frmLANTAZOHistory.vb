@@ -50,7 +50,7 @@ Public Class frmLANTAZOHistory
     Private Function LoadGrid() As Boolean
         Try
             Dim dirFiles As DirectoryInfo
-            Dim strFiles() As FileInfo
+            Dim aryFiles() As FileInfo
             Dim intLineCount As Integer
             Dim objRow As DataGridViewRow
             Dim strPrevCust As String
@@ -66,17 +66,16 @@ Public Class frmLANTAZOHistory
             End If
 
             dirFiles = New DirectoryInfo(objSettings.strLocalSavePath)
-            strFiles = dirFiles.GetFiles("*.ORD")
+            aryFiles = dirFiles.GetFiles("*.ORD")
             intLineCount = 0
 
             dgOrders.Rows.Clear()
-            If strFiles.Length > 0 Then
+            If aryFiles.Length > 0 Then
                 ' Rows are pre-created for every file and filled by index, so intLineCount must
                 ' advance once per file.
-                dgOrders.Rows.Add(strFiles.Count)
+                dgOrders.Rows.Add(aryFiles.Count)
                 Try
                     For Each objfi In dirFiles.GetFiles("*.ORD")
-                        objRow = New DataGridViewRow
                         objRow = dgOrders.Rows(intLineCount)
                         ' Order file names are fixed-width. Position 0 is a prefix, 1-6 the
                         ' customer number, 7-12 the Seq#, 13 the type, 14-16 the line count and
@@ -397,16 +396,16 @@ Public Class frmLANTAZOHistory
     End Sub
 
     Private Sub DeleteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteToolStripMenuItem.Click
-        Dim strELFfile As String
+        Dim strOrderFile As String
         Try
             strMessage("")
             If SelectOrder() = False Then
                 Throw New Exception(mstrError)
             End If
-            strELFfile = objSettings.strLocalSavePath & IO.Path.DirectorySeparatorChar & mstrSelOrderFilename
+            strOrderFile = objSettings.strLocalSavePath & IO.Path.DirectorySeparatorChar & mstrSelOrderFilename
             ' The file is deleted before the row is removed, so if the delete throws, the row
             ' stays in the grid.
-            File.Delete(strELFfile)
+            File.Delete(strOrderFile)
             ' The stored row index is not adjusted afterwards. SelectOrder clamps it if it now
             ' points past the end.
             dgOrders.Rows.RemoveAt(mintSelOrderRow)
@@ -419,14 +418,14 @@ Public Class frmLANTAZOHistory
     End Sub
 
     Private Sub ViewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewToolStripMenuItem.Click
-        Dim objframord As frmLANTAZOOrderView
+        Dim frmOrderView As frmLANTAZOOrderView
         Try
             strMessage("")
             If SelectOrder() = False Then
                 Throw New Exception(mstrError)
             End If
-            objframord = New frmLANTAZOOrderView
-            objframord.Dialog_Load(mstrSelOrderFilename)
+            frmOrderView = New frmLANTAZOOrderView
+            frmOrderView.Dialog_Load(mstrSelOrderFilename)
             ' The grid is rebuilt from disk after Dialog_Load returns.
             If LoadGrid() = False Then
                 Throw New Exception(mstrError)
@@ -439,7 +438,7 @@ Public Class frmLANTAZOHistory
 
     Private Sub btnDeleteAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteAll.Click
         Dim intIndex As Integer
-        Dim strELFfile As String
+        Dim strOrderFile As String
 
         Try
             strMessage("")
@@ -450,11 +449,11 @@ Public Class frmLANTAZOHistory
                 If MsgBox("Are you sure you want to delete ALL orders?  Click OK to delete all orders, cancel to return without deleting.", MsgBoxStyle.OkCancel, "" & gstrAppName & " - Delete ALL Orders?") = MsgBoxResult.Ok Then
                     For intIndex = 0 To dgOrders.Rows.Count - 1
                         mstrSelOrderFilename = dgOrders.Rows(intIndex).Cells(enumGridColumns.inteColFilename).Value
-                        strELFfile = objSettings.strLocalSavePath & IO.Path.DirectorySeparatorChar & mstrSelOrderFilename
+                        strOrderFile = objSettings.strLocalSavePath & IO.Path.DirectorySeparatorChar & mstrSelOrderFilename
                         ' Each file's error is recorded and skipped so the remaining files are
                         ' still deleted.
                         Try
-                            File.Delete(strELFfile)
+                            File.Delete(strOrderFile)
                         Catch ex As Exception
                             mstrError = ex.Message
                         End Try
@@ -473,7 +472,7 @@ Public Class frmLANTAZOHistory
     End Sub
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
-        Dim strELFfile As String
+        Dim strOrderFile As String
 
         Try
             strMessage("")
@@ -485,10 +484,10 @@ Public Class frmLANTAZOHistory
                 Throw New Exception(mstrError)
             End If
 
-            strELFfile = objSettings.strLocalSavePath & IO.Path.DirectorySeparatorChar & mstrSelOrderFilename
+            strOrderFile = objSettings.strLocalSavePath & IO.Path.DirectorySeparatorChar & mstrSelOrderFilename
             ' The file is deleted before the row is removed, so if the delete throws, the row
             ' stays in the grid.
-            File.Delete(strELFfile)
+            File.Delete(strOrderFile)
             dgOrders.Rows.RemoveAt(mintSelOrderRow)
 
             strMessage("Deleted order " & mstrSelOrderNo)
@@ -548,7 +547,7 @@ Public Class frmLANTAZOHistory
     End Sub
 
     Private Sub btnView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnView.Click
-        Dim objframord As frmLANTAZOOrderView
+        Dim frmOrderView As frmLANTAZOOrderView
         Try
             strMessage("")
             If dgOrders.Rows.Count = 0 Then
@@ -559,8 +558,8 @@ Public Class frmLANTAZOHistory
                 Throw New Exception(mstrError)
             End If
 
-            objframord = New frmLANTAZOOrderView
-            objframord.Dialog_Load(mstrSelOrderFilename)
+            frmOrderView = New frmLANTAZOOrderView
+            frmOrderView.Dialog_Load(mstrSelOrderFilename)
             ' The grid is rebuilt from disk after Dialog_Load returns.
             If LoadGrid() = False Then
                 Throw New Exception(mstrError)
@@ -661,12 +660,9 @@ Public Class frmLANTAZOHistory
 
     Private Sub strMessage(ByVal pstrMessage As String, Optional ByVal pintColor As Integer = 0)
 
-        Dim objColor As Color = Color.Black
-
         ' Any positive pintColor marks an error. An empty error text leaves the current label text
         ' unchanged.
         If pintColor > 0 Then
-            objColor = Color.Red
             If pstrMessage.Trim.Length > 0 Then
                 lblMessage.Text = "Error : " & pstrMessage
             End If
@@ -675,8 +671,6 @@ Public Class frmLANTAZOHistory
         End If
     End Sub
     Private Sub strMessageBox(ByVal pstrMessage As String, Optional ByVal pintColor As Integer = 0)
-
-        Dim objColor As Color = Color.Black
 
         ' Blank text shows no message box and leaves the label as it is.
         If pstrMessage.Trim.Length = 0 Then

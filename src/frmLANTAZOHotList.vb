@@ -70,11 +70,9 @@ Public Class frmLANTAZOHotList
         Dim tfprHotList As FileIO.TextFieldParser
 
         Dim intColCount As Integer
-        Dim intRowCount As Integer
         Dim intColQty As Integer
         Dim intRowQty As Integer
 
-        Dim f As FileInfo
         Dim strArray() As String
         Dim dt As DataTable
 
@@ -180,7 +178,6 @@ Public Class frmLANTAZOHotList
         Dim tfprHotList As FileIO.TextFieldParser
 
         Dim intColCount As Integer
-        Dim intRowCount As Integer
         Dim intColQty As Integer
         Dim intRowQty As Integer
 
@@ -262,7 +259,7 @@ Public Class frmLANTAZOHotList
     End Function
     'On double click add the item to the main order
     Private Sub dgItems_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgItems.MouseDoubleClick
-        Dim y As String
+        Dim strItemNo As String
         Try
             If e.Button = Windows.Forms.MouseButtons.Left Then
                 ' A double-click on the header or on empty space gives RowIndex -1. Indexing Rows
@@ -274,14 +271,10 @@ Public Class frmLANTAZOHotList
                     Throw New Exception("Invalid item, double click on a valid item to select it")
                 End If
 
-                Dim clsItem As New clsLANTAZOItem
-
-                Dim x As Integer = dgHTI.RowIndex
-
-                y = dgItems.Rows(dgHTI.RowIndex).Cells(3).Value
+                strItemNo = dgItems.Rows(dgHTI.RowIndex).Cells(3).Value
 
                 ' Add the selected item to the line
-                AddItemLine(y)
+                AddItemLine(strItemNo)
             End If
         Catch ex As Exception
             mstrError = ex.Message
@@ -294,47 +287,45 @@ Public Class frmLANTAZOHotList
         Dim intAddQty As Integer = 0
         Dim intNewQty As Integer = 0
 
-        Dim clsItem As clsLANTAZOItem
-        Dim clsSelItem As clsLANTAZOSelItem
+        Dim objItem As clsLANTAZOItem
+        Dim objSelItem As clsLANTAZOSelItem
 
         Try
-            clsSelItem = New clsLANTAZOSelItem
             ' The lookup is by item and unit together, so the same item under another unit counts
             ' as a separate line.
-            clsSelItem = mobjSelItems.FindItemUnit(pstrItemNo, mstrDefaultUnit)
-            If Not clsSelItem.blnNewItem Then
+            objSelItem = mobjSelItems.FindItemUnit(pstrItemNo, mstrDefaultUnit)
+            If Not objSelItem.blnNewItem Then
                 ' Val turns a quantity of "3" into 3, which makes the new quantity 4. A
                 ' non-numeric quantity counts as 0.
-                intOrderQty = Val(clsSelItem.strQty)
+                intOrderQty = Val(objSelItem.strQty)
 
                 intAddQty = 1
                 intNewQty = intOrderQty + intAddQty
 
                 ' Increment QTY
                 mobjSelItems.ReplaceQty(pstrItemNo, mstrDefaultUnit, intNewQty)
-                strMessage(clsSelItem.strItemNum & ":" & clsSelItem.strItemDesc.Trim & " (" & intNewQty & ").")
+                strMessage(objSelItem.strItemNum & ":" & objSelItem.strItemDesc.Trim & " (" & intNewQty & ").")
             Else
-                clsItem = New clsLANTAZOItem
-                clsItem = mobjItems.FindItem(pstrItemNo)
-                If Not clsItem.blnNewItem Then
+                objItem = mobjItems.FindItem(pstrItemNo)
+                If Not objItem.blnNewItem Then
                     intAddQty = 1
 
-                    clsSelItem.Copy(clsItem)
-                    clsSelItem.strQty = intAddQty.ToString
-                    clsSelItem.strUnit = mstrDefaultUnit
+                    objSelItem.Copy(objItem)
+                    objSelItem.strQty = intAddQty.ToString
+                    objSelItem.strUnit = mstrDefaultUnit
                 Else
                     ' An item missing from the item file is still added with a placeholder
                     ' description, so the number stays on the order.
                     intAddQty = 1
 
-                    clsSelItem.strItemNum = pstrItemNo
-                    clsSelItem.strItemDesc = "Item not in Item File"
-                    clsSelItem.strQty = intAddQty.ToString
-                    clsSelItem.strUnit = mstrDefaultUnit
+                    objSelItem.strItemNum = pstrItemNo
+                    objSelItem.strItemDesc = "Item not in Item File"
+                    objSelItem.strQty = intAddQty.ToString
+                    objSelItem.strUnit = mstrDefaultUnit
                 End If
-                mobjSelItems.Add(clsSelItem)
+                mobjSelItems.Add(objSelItem)
 
-                strMessage(clsSelItem.strItemNum & ":" & clsSelItem.strItemDesc.Trim & " added.")
+                strMessage(objSelItem.strItemNum & ":" & objSelItem.strItemDesc.Trim & " added.")
             End If
         Catch ex As Exception
             mstrError = ex.Message
@@ -354,16 +345,13 @@ Public Class frmLANTAZOHotList
     ' Help for this Form
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
         Dim fn As String
-        Dim fi As FileInfo
-        Dim p As Process
-
 
         Try
             ' strInstallPath is joined without a separator, so it must end with a backslash.
             fn = objSettings.strInstallPath & "LANTAZOHelp\LANTAZOHotList.pdf"
 
             If File.Exists(fn) Then
-                p = Process.Start(fn)
+                Process.Start(fn)
             Else
                 ' File not there
                 Throw New Exception("Help file has not been installed.")
@@ -392,12 +380,9 @@ Public Class frmLANTAZOHotList
     End Sub
 
     Private Sub strMessage(ByVal pstrMessage As String, Optional ByVal pintColor As Integer = 0)
-        Dim aColor As System.Drawing.Color = Color.Black
 
         ' Any positive colour code is treated as an error and prefixed with "Error : ".
         If pintColor > 0 Then ' Error Message
-            aColor = Color.Red
-
             If pstrMessage.Trim.Length > 0 Then
                 lblMessage.Text = "Error : " & pstrMessage
             End If
@@ -408,7 +393,6 @@ Public Class frmLANTAZOHotList
     End Sub
     'Updating the message box
     Private Sub strMessageBox(ByVal pstrMessage As String, Optional ByVal pintColor As Integer = 0)
-        Dim aColor As System.Drawing.Color = Color.Black
 
         ' Unlike strMessage, this also shows a modal box, so blank messages are dropped first.
         If pstrMessage.Trim.Length = 0 Then
@@ -425,7 +409,6 @@ Public Class frmLANTAZOHotList
     End Sub
 
     Private Sub InitTabletEvents()
-        Dim strError As String
 
         Try
             strMessage("Initializing Tablet Functions...")

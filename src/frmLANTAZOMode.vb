@@ -16,7 +16,7 @@ Public Class frmLANTAZOMode
     Private Sub frmLANTAZOMode_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         'Load the form
         Try
-            Dim objForm As New clsSELTAVOControls(Me)
+            Dim objControls As New clsSELTAVOControls(Me)
 
             InitTabletEvents()      'Adapt apps to tablet screens
 
@@ -138,7 +138,7 @@ Public Class frmLANTAZOMode
                 'Credits are enabled
                 If pstrReasons.Length > 0 Then
                     'There are restricted reasons, split them up and load them
-                    arrValue = pstrReasons.Split(CChar(","))
+                    arrValue = pstrReasons.Split(","c)
                     'Load the table
                     For intCount As Integer = 0 To arrValue.Length - 1
                         objTable.Rows.Add()("Reason") = arrValue(intCount)
@@ -170,7 +170,7 @@ Public Class frmLANTAZOMode
                 'Warehouses are enabled
                 If pstrWarehouses.Length > 0 Then
                     'There are restricted warehouses, split them up and load them
-                    arrValue = pstrWarehouses.Split(CChar(","))
+                    arrValue = pstrWarehouses.Split(","c)
                     'Load the table
                     For intCount As Integer = 0 To arrValue.Length - 1
                         objTable.Rows.Add()("Warehouse") = arrValue(intCount)
@@ -756,8 +756,6 @@ Public Class frmLANTAZOMode
     Private Sub strMessage(ByVal pstrMessage As String, Optional ByVal pintColor As Integer = 0)
         'Put a message in the format pane
 
-        Dim clrMessage As Color = Color.Black
-        If pintColor > 0 Then clrMessage = Color.Red
         If pstrMessage.Trim.Length > 0 Then
             If pintColor > 0 Then
                 lblMessage.Text = "Error : " & pstrMessage
@@ -775,7 +773,6 @@ Public Class frmLANTAZOMode
     ''' </summary>
     Private Sub strMessageBox(ByVal pstrMessage As String, Optional ByVal pintColor As Integer = 0)
         'Put a message in the message box and format pane
-        Dim clrMessage As Color = Color.Black
         If pstrMessage.Trim.Length = 0 Then Exit Sub
         If pintColor > 0 Then
             lblMessage.Text = "Error : " & pstrMessage

@@ -269,20 +269,20 @@ Partial Public Class frmLANTAZOOrderEdit
         End Try
     End Function
 
-    Private Sub EnableOrder(ByVal pbln As Boolean)
+    Private Sub EnableOrder(ByVal pblnEnable As Boolean)
         Try
-            grpOrdHdr.Enabled = pbln
-            grpItemEntry.Enabled = pbln
-            btnHistory.Enabled = pbln
-            btnDC.Enabled = pbln
-            btnPortal.Enabled = pbln
-            btnHotList.Enabled = pbln
+            grpOrdHdr.Enabled = pblnEnable
+            grpItemEntry.Enabled = pblnEnable
+            btnHistory.Enabled = pblnEnable
+            btnDC.Enabled = pblnEnable
+            btnPortal.Enabled = pblnEnable
+            btnHotList.Enabled = pblnEnable
 
-            ' Scanner buttons follow pbln for the scan types their handlers load: Opticon 0, text
+            ' Scanner buttons follow pblnEnable for the scan types their handlers load: Opticon 0, text
             ' file 1, CSV file 2 and CS3070 7. For any other type they stay hidden.
             If objSettings.intScanType = clsLANTAZOSettings.enumDeviceConnect.OPTICON Or objSettings.intScanType = clsLANTAZOSettings.enumDeviceConnect.TEXTFILE Or objSettings.intScanType = clsLANTAZOSettings.enumDeviceConnect.CSVFILE Or objSettings.intScanType = clsLANTAZOSettings.enumDeviceConnect.CS3070 Then
-                btnScannerDump.Enabled = pbln
-                btnScannerClear.Enabled = pbln
+                btnScannerDump.Enabled = pblnEnable
+                btnScannerClear.Enabled = pblnEnable
                 btnScannerDump.Visible = True
                 btnScannerClear.Visible = True
             Else
@@ -291,7 +291,7 @@ Partial Public Class frmLANTAZOOrderEdit
             End If
 
             ' The grid is reloaded only when enabling, and disabling leaves its contents.
-            If pbln Then LoadDOGrid()
+            If pblnEnable Then LoadDOGrid()
         Catch ex As Exception
             ' Errors are only recorded in mstrError and not shown.
             mstrError = ex.Message

@@ -11,17 +11,14 @@ Partial Public Class frmLANTAZOOrderEdit
 
         Try
 
-            Dim sDCSiteName As String = strDCSite
-
             Try
                 ' Any Win32Exception from opening the page is shown to the user. Other exceptions
                 ' go to the message line through the outer Catch.
-                System.Diagnostics.Process.Start(sDCSiteName)
+                System.Diagnostics.Process.Start(strDCSite)
             Catch exception1 As System.ComponentModel.Win32Exception When exception1.ErrorCode = -2147467259
                 MessageBox.Show(exception1.Message)
             Catch exception2 As System.ComponentModel.Win32Exception
-                Dim winException As System.ComponentModel.Win32Exception = exception2
-                MessageBox.Show(winException.Message)
+                MessageBox.Show(exception2.Message)
 
             End Try
 
@@ -36,15 +33,12 @@ Partial Public Class frmLANTAZOOrderEdit
 
         Try
 
-            Dim sCompanySiteName As String = strCompanySite
-
             Try
-                System.Diagnostics.Process.Start(sCompanySiteName)
+                System.Diagnostics.Process.Start(strCompanySite)
             Catch exception1 As System.ComponentModel.Win32Exception When exception1.ErrorCode = -2147467259
                 MessageBox.Show(exception1.Message)
             Catch exception2 As System.ComponentModel.Win32Exception
-                Dim winException As System.ComponentModel.Win32Exception = exception2
-                MessageBox.Show(winException.Message)
+                MessageBox.Show(exception2.Message)
 
             End Try
         Catch ex As Exception
@@ -178,7 +172,6 @@ Partial Public Class frmLANTAZOOrderEdit
     End Sub
 
     Private Function UpdateDOCompanyInfo(Optional ByVal pblnDisplayMessage As Boolean = True) As Boolean
-        Dim functionReturnValue As Boolean = False
 
         Try
 

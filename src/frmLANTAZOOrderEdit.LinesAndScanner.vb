@@ -181,7 +181,7 @@ End_Sub:
                 ' A nonzero Price takes precedence over UP, and UP is used only when Price is 0.
                 ' For example, Qty 3 with Price "1250" gives 3 × 12.50 = 37.50 Extended.
                 If sngPrice1 <> 0 Then
-                    sngLineTotal = CSng(intQty * sngPrice1)
+                    sngLineTotal = intQty * sngPrice1
                 Else
                     sngLineTotal = intQty * sngUP
                 End If
@@ -418,28 +418,28 @@ End_Sub:
     End Sub
 
     Private Function Clear() As Boolean
-        Dim intPort As Long
+        Dim lngPort As Long
         Dim lngStatus As Long
         Try
             ' A port setting that is not numeric gives port 0.
-            intPort = Val(objSettings.strColDevPort)
+            lngPort = Val(objSettings.strColDevPort)
             lngStatus = -1
 
             strMessage()
 
-            lngStatus = clearDevice(intPort)
+            lngStatus = clearDevice(lngPort)
 
             Select Case lngStatus
                 Case clsLANTAZOSettings.enumDeviceConnect.OPTICON
                     strMessage("Data clear successfully!")
                 Case 1
-                    mstrError = "Could not initialize the device at comm port " & intPort
+                    mstrError = "Could not initialize the device at comm port " & lngPort
                     strMessage(mstrError)
                 Case 2
-                    mstrError = "Could not clear the data on the device at comm port " & intPort
+                    mstrError = "Could not clear the data on the device at comm port " & lngPort
                     strMessage(mstrError)
                 Case Else
-                    mstrError = "Could not clear the data on the device at comm port " & intPort
+                    mstrError = "Could not clear the data on the device at comm port " & lngPort
                     strMessage(mstrError)
 
             End Select
@@ -455,10 +455,8 @@ End_Sub:
     End Function
 
     Private Function ClearDataViaText() As Boolean
-        Dim intPort As Long
         Dim strPath As String
         Try
-            intPort = -1
             strPath = objSettings.strPathFileLoadText
 
             strMessage()
@@ -480,10 +478,8 @@ End_Sub:
     End Function
 
     Private Function ClearDataViaCSV() As Boolean
-        Dim intPort As Long
         Dim strPath As String
         Try
-            intPort = -1
             strPath = objSettings.strPathFileLoadCSV
 
             strMessage()
@@ -577,16 +573,16 @@ End_Sub:
     End Sub
 
     Function SetTime() As Boolean
-        Dim lngStatus As Integer
+        Dim intStatus As Integer
         Dim datSetTime As Date
-        lngStatus = -1
+        intStatus = -1
 
         Try
             ' Building the date from its parts drops the fractional seconds from Now.
             datSetTime = New DateTime(Now.Year, Now.Month, Now.Day, Now.Hour, Now.Minute, Now.Second)
-            lngStatus = Opticon.csp2.SetTime(datSetTime)
+            intStatus = Opticon.csp2.SetTime(datSetTime)
             ' A status of 0 means success, and any other status is included in the message.
-            If lngStatus <> 0 Then Throw New Exception("Time could not set (" & lngStatus.ToString & ").")
+            If intStatus <> 0 Then Throw New Exception("Time could not set (" & intStatus.ToString & ").")
 
             Return True
         Catch exc As Exception
@@ -597,16 +593,16 @@ End_Sub:
     End Function
 
     Private Function ReceiveData() As Boolean
-        Dim intPort As Long
+        Dim lngPort As Long
         Dim lngStatus As Long
         Try
             lngStatus = -1
-            intPort = Val(objSettings.strColDevPort)
+            lngPort = Val(objSettings.strColDevPort)
 
             strMessage()
             ' getBarcodes reports its result through lngStatus. 0 means data was read, 1 means no
             ' device on the port, and 2 means the device holds no data.
-            mclsBarCodes = getBarcodes(CInt(intPort), lngStatus)
+            mclsBarCodes = getBarcodes(CInt(lngPort), lngStatus)
 
             Select Case lngStatus
                 Case 0
@@ -621,9 +617,9 @@ End_Sub:
                 Case 1
                     ' Each failure shows a message box and then throws, so the handler below
                     ' reports the same failure again in the status message.
-                    Dim strMsg As String = "The scanner could not be found at port " & intPort & ".  Please verify that the scanner is connected correctly. "
+                    Dim strMsg As String = "The scanner could not be found at port " & lngPort & ".  Please verify that the scanner is connected correctly. "
                     MsgBox(strMsg, MsgBoxStyle.Exclamation, "Scanner NOT Connected")
-                    Throw New Exception("The scanner cannot be found at port " & intPort & ".")
+                    Throw New Exception("The scanner cannot be found at port " & lngPort & ".")
                 Case 2
                     Dim strMsg As String = "There is no data on the scanner. "
                     MsgBox(strMsg, MsgBoxStyle.Exclamation, "No Data on Scanner")
@@ -631,7 +627,7 @@ End_Sub:
                 Case Else
                     Dim strMsg As String = "Problem with scanner, restart " & gstrAppName & " and try again. "
                     MsgBox(strMsg, MsgBoxStyle.Exclamation, "Lost Connection")
-                    Throw New Exception("Problem with scanner, restart " & gstrAppName & " and try again. " & "(" & intPort & ")")
+                    Throw New Exception("Problem with scanner, restart " & gstrAppName & " and try again. " & "(" & lngPort & ")")
 
             End Select
 

@@ -1,9 +1,7 @@
 Imports System.Security.Cryptography.X509Certificates
 Imports System.Runtime.InteropServices
-Imports Chilkat
 Imports System.IO
 Imports System.Data.OleDb
-Imports Opticon.csp2.net
 Imports System.Net.Mail.SmtpClient
 Imports System.Net.Mail.MailMessage
 Imports System.Net.Mail.MailPriority
@@ -346,7 +344,7 @@ Partial Public Class frmLANTAZOOrderEdit
     Private Function LoadNewOrder() As Boolean
 
         Dim i As Integer
-        Dim intCurreOrd As Integer
+        Dim intLastOrderNo As Integer
 
         Try
 
@@ -361,10 +359,10 @@ Partial Public Class frmLANTAZOOrderEdit
             If mobjOrder.mstrOrderNumber = strNull Then mobjOrder.mstrOrderNumber = ""
 
 
-            intCurreOrd = objSettings.intLastOrderNumber
+            intLastOrderNo = objSettings.intLastOrderNumber
             ' The new number is the last used number plus one. For example, 41 gives 42.
-            mobjOrder.mstrOrderNumber = intCurreOrd + 1
-            If intCurreOrd <= 0 Then
+            mobjOrder.mstrOrderNumber = intLastOrderNo + 1
+            If intLastOrderNo <= 0 Then
                 txtRemoteOrderNo.Text = 1
             End If
             'Set up the order pg

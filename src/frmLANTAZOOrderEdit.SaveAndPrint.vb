@@ -128,7 +128,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
         '--- Total Tab - Show how many items they have selected, count those that have not been priced
 
-        Dim intC As Integer
+        Dim intPieceCnt As Integer
         Dim intBadItemCnt As Integer
         Dim singTotInv As Single
         Dim i As Integer
@@ -142,7 +142,7 @@ Partial Public Class frmLANTAZOOrderEdit
             lblItemCnt.Text = dgLines.RowCount
 
             lblPieceCnt.Text = "0"
-            intC = 0
+            intPieceCnt = 0
 
             singTotInv = 0.0
 
@@ -152,7 +152,7 @@ Partial Public Class frmLANTAZOOrderEdit
                 Else
                     ' Option Strict Off adds the cell Object to an Integer. A value that cannot
                     ' convert throws, and the whole tab reports the error.
-                    intC = intC + dgLines.Rows(i).Cells("Qty").Value
+                    intPieceCnt = intPieceCnt + dgLines.Rows(i).Cells("Qty").Value
                 End If
 
                 If dgLines.Rows(i).Cells("Extended").Value Is DBNull.Value Then
@@ -169,7 +169,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
             Next i
 
-            lblPieceCnt.Text = intC.ToString
+            lblPieceCnt.Text = intPieceCnt.ToString
 
             lblProblemItems.Text = "Lines without pricing: " & intBadItemCnt
 
@@ -261,7 +261,6 @@ Partial Public Class frmLANTAZOOrderEdit
             ' two-digit day, last two digits of the year. The FirstDayOfWeek and FirstWeekOfYear
             ' arguments do not affect DateInterval.Day.
             If mobjOrder.mstrOrderType = "Pre-book" Then
-                Dim strDate As String = CStr(dtpShipDate.Value)
                 Dim strMonth, strDay, strYear As String
                 strYear = CStr(VB.Year(dtpShipDate.Value))
                 strMonth = CStr(VB.Month(dtpShipDate.Value))
@@ -313,9 +312,8 @@ Partial Public Class frmLANTAZOOrderEdit
 
 
     ''' <summary>
-    ''' Battery-triggered save. With no customer it returns True without saving. Otherwise export
-    ''' status is always "X", and both counts are written as the fixed text "99" instead of the
-    ''' totals labels.
+    ''' Battery-triggered save. With no customer it returns True without saving. Otherwise it saves
+    ''' as PerformSave does.
     ''' </summary>
     Private Function PerformTempSave() As Boolean
 
@@ -348,7 +346,6 @@ Partial Public Class frmLANTAZOOrderEdit
             End If
 
             If mobjOrder.mstrOrderType = "Pre-book" Then
-                Dim strDate As String = CStr(dtpShipDate.Value)
                 Dim strMonth, strDay, strYear As String
                 strYear = CStr(VB.Year(dtpShipDate.Value))
                 strMonth = CStr(VB.Month(dtpShipDate.Value))
@@ -360,7 +357,7 @@ Partial Public Class frmLANTAZOOrderEdit
             mobjOrder.mstrMessage = txtMessage.Text
             mobjOrder.mstrPONumber = txtPO.Text
 
-            ' The counts and the export mark are the order's own, as on Save.
+            ' "X" marks the order for export; "H" keeps it on the device.
             If chkExportOrder.Checked = True Then
                 mobjOrder.mstrExportStatus = "X"
             Else
@@ -514,7 +511,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
         Dim intPage, intC As Integer
         Dim sngSavePageY, sngX, sngY As Single
-        Dim mstrText As String
+        Dim strText As String
 
         Try
 
@@ -524,8 +521,8 @@ Partial Public Class frmLANTAZOOrderEdit
 
             PrintHeader(intPage, sngX, sngY)
 
-            mstrText = "Item" & vbTab & vbTab & "Unit" & vbTab & vbTab & "Qty" & vbTab & vbTab & "OP" & vbTab & vbTab & "CR" & vbCrLf
-            objSettings.SetText(mstrText, intPage, sngX, sngY, 300, objSettings.objPDF.objFont.Height, "L")
+            strText = "Item" & vbTab & vbTab & "Unit" & vbTab & vbTab & "Qty" & vbTab & vbTab & "OP" & vbTab & vbTab & "CR" & vbCrLf
+            objSettings.SetText(strText, intPage, sngX, sngY, 300, objSettings.objPDF.objFont.Height, "L")
 
             sngSavePageY = sngY
             sngY = sngY + 17
@@ -539,8 +536,8 @@ Partial Public Class frmLANTAZOOrderEdit
                         sngY = sngSavePageY
                         sngX = 300
 
-                        mstrText = "Item" & vbTab & vbTab & "Unit" & vbTab & vbTab & "Qty" & vbTab & vbTab & "OP" & vbTab & vbTab & "CR" & vbCrLf
-                        objSettings.SetText(mstrText, intPage, sngX, sngY, 300, objSettings.objPDF.objFont.Height, "L")
+                        strText = "Item" & vbTab & vbTab & "Unit" & vbTab & vbTab & "Qty" & vbTab & vbTab & "OP" & vbTab & vbTab & "CR" & vbCrLf
+                        objSettings.SetText(strText, intPage, sngX, sngY, 300, objSettings.objPDF.objFont.Height, "L")
 
                         sngY = sngY + 17
 
@@ -556,21 +553,21 @@ Partial Public Class frmLANTAZOOrderEdit
                         ' first page, so every page starts its lines at the same y.
                         sngY = sngSavePageY
 
-                        mstrText = "Item" & vbTab & vbTab & "Unit" & vbTab & vbTab & "Qty" & vbTab & vbTab & "OP" & vbTab & vbTab & "CR" & vbCrLf
-                        objSettings.SetText(mstrText, intPage, sngX, sngY, 300, objSettings.objPDF.objFont.Height, "L")
+                        strText = "Item" & vbTab & vbTab & "Unit" & vbTab & vbTab & "Qty" & vbTab & vbTab & "OP" & vbTab & vbTab & "CR" & vbCrLf
+                        objSettings.SetText(strText, intPage, sngX, sngY, 300, objSettings.objPDF.objFont.Height, "L")
 
                         sngY = sngY + 17
                     End If
 
                 End If
 
-                mstrText = mobjOrder.objLines.Item(intC).mstrItemNo
-                mstrText += vbTab & vbTab & mobjOrder.objLines.Item(intC).mstrUnit
-                mstrText += vbTab & vbTab & mobjOrder.objLines.Item(intC).mstrSign & mobjOrder.objLines.Item(intC).mstrQty
-                mstrText += vbTab & vbTab & mobjOrder.objLines.Item(intC).mstrPrice
-                mstrText += vbTab & vbTab & mobjOrder.objLines.Item(intC).mstrCReason
+                strText = mobjOrder.objLines.Item(intC).mstrItemNo
+                strText += vbTab & vbTab & mobjOrder.objLines.Item(intC).mstrUnit
+                strText += vbTab & vbTab & mobjOrder.objLines.Item(intC).mstrSign & mobjOrder.objLines.Item(intC).mstrQty
+                strText += vbTab & vbTab & mobjOrder.objLines.Item(intC).mstrPrice
+                strText += vbTab & vbTab & mobjOrder.objLines.Item(intC).mstrCReason
 
-                objSettings.SetText(mstrText, intPage, sngX, sngY, 300, objSettings.objPDF.objFont.Height, "L")
+                objSettings.SetText(strText, intPage, sngX, sngY, 300, objSettings.objPDF.objFont.Height, "L")
 
                 sngY = sngY + 12
 
@@ -596,9 +593,9 @@ Partial Public Class frmLANTAZOOrderEdit
 
         'zf = zero fill 
 
-        Dim mstrText As New StringBuilder(pintMaxLen, pintMaxLen)
+        Dim sbText As New StringBuilder(pintMaxLen, pintMaxLen)
         Dim intC As Integer
-        Dim mstrPad As String
+        Dim strPad As String
 
         Try
 
@@ -614,20 +611,20 @@ Partial Public Class frmLANTAZOOrderEdit
                 intC = pintMaxLen
             End If
 
-            mstrPad = New String("0", intC)
+            strPad = New String("0", intC)
 
             Try
                 If intC > 0 Then
-                    mstrText.Append(mstrPad & pstr)
+                    sbText.Append(strPad & pstr)
                 Else
-                    mstrText.Append(pstr)
+                    sbText.Append(pstr)
                 End If
 
             Catch ex As Exception
 
             End Try
 
-            Return mstrText.ToString
+            Return sbText.ToString
 
         Catch ex As Exception
             Return ""
@@ -641,9 +638,9 @@ Partial Public Class frmLANTAZOOrderEdit
     ''' </summary>
     Private Function FormatFixedLenString(ByVal pstr As String, ByVal pintMaxLen As Integer) As String
 
-        Dim mstrText As New StringBuilder(pintMaxLen, pintMaxLen)
+        Dim sbText As New StringBuilder(pintMaxLen, pintMaxLen)
         Dim intC As Integer
-        Dim mstrPad As String
+        Dim strPad As String
 
         Try
 
@@ -659,15 +656,15 @@ Partial Public Class frmLANTAZOOrderEdit
                 intC = pintMaxLen
             End If
 
-            mstrPad = New String(" ", intC)
+            strPad = New String(" ", intC)
 
             If intC > 0 Then
-                mstrText.Append(pstr & mstrPad)
+                sbText.Append(pstr & strPad)
             Else
-                mstrText.Append(pstr)
+                sbText.Append(pstr)
             End If
 
-            Return mstrText.ToString
+            Return sbText.ToString
 
         Catch ex As Exception
             Return ""
@@ -681,10 +678,10 @@ Partial Public Class frmLANTAZOOrderEdit
     ''' </summary>
     Private Function LoadDataFromUI(ByVal pdgLines As DataGridView) As Boolean
 
-        Dim intPage, intX, intQty, intPad As Integer
+        Dim intPage, intX, intPad As Integer
         Dim intWidth, intDX, intWidth1, intDX1, intWidth2, intDX2, intWidth3 As Integer
         Dim sngSavePageY, sngX, sngY As Single
-        Dim mstrItemNo, mstrDesc, mstrUnit, mstrQty As String
+        Dim strItemNo, strDesc, strUnit, strQty As String
         Dim objLine As DataGridViewRow
 
         Try
@@ -695,19 +692,17 @@ Partial Public Class frmLANTAZOOrderEdit
 
             PrintHeader(intPage, sngX, sngY)
 
-            intQty = 500
-
             intPad = 12
-            mstrItemNo = FormatFixedLenString("Item", intPad)
+            strItemNo = FormatFixedLenString("Item", intPad)
 
             intPad = 70
-            mstrDesc = FormatFixedLenString("Description", intPad)
+            strDesc = FormatFixedLenString("Description", intPad)
 
             intPad = 12
-            mstrUnit = FormatFixedLenString("Unit", intPad)
+            strUnit = FormatFixedLenString("Unit", intPad)
 
             intPad = 10
-            mstrQty = FormatFixedLenString("Qty", intPad)
+            strQty = FormatFixedLenString("Qty", intPad)
 
             intX = CInt(objSettings.objPDF.sngPageLeftMargin)
 
@@ -721,10 +716,10 @@ Partial Public Class frmLANTAZOOrderEdit
             intDX2 = 360
             intWidth3 = 40
 
-            objSettings.SetText(mstrItemNo, intPage, intX, sngY, intWidth, objSettings.objPDF.objFont.Height, "L")
-            objSettings.SetText(mstrDesc, intPage, intDX, sngY, intWidth1, objSettings.objPDF.objFont.Height, "L")
-            objSettings.SetText(mstrUnit, intPage, intDX1, sngY, intWidth2, objSettings.objPDF.objFont.Height, "R")
-            objSettings.SetText(mstrQty, intPage, intDX2, sngY, intWidth3, objSettings.objPDF.objFont.Height, "R")
+            objSettings.SetText(strItemNo, intPage, intX, sngY, intWidth, objSettings.objPDF.objFont.Height, "L")
+            objSettings.SetText(strDesc, intPage, intDX, sngY, intWidth1, objSettings.objPDF.objFont.Height, "L")
+            objSettings.SetText(strUnit, intPage, intDX1, sngY, intWidth2, objSettings.objPDF.objFont.Height, "R")
+            objSettings.SetText(strQty, intPage, intDX2, sngY, intWidth3, objSettings.objPDF.objFont.Height, "R")
 
             sngX = objSettings.objPDF.sngPageLeftMargin
 
@@ -733,7 +728,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
             For Each objLine In pdgLines.Rows
 
-                ' The columns stand at fixed x positions, so a full page goes on on a new page.
+                ' The columns stand at fixed x positions, so a full page continues on a new page.
                 If sngY > objSettings.objPDF.sngPageHeightAdj Then
                     intPage = intPage + 1
                     objSettings.objPDFData.NewPage()
@@ -750,21 +745,21 @@ Partial Public Class frmLANTAZOOrderEdit
 
                 ' A DBNull cell cannot convert to the String parameter under Option Strict Off.
                 ' That row throws, and printing stops with the error shown by the catch below.
-                mstrItemNo = FormatFixedLenString(objLine.Cells(enumLineColumns.inteItem).Value, 12)
-                mstrDesc = FormatFixedLenString(objLine.Cells(enumLineColumns.inteItemDesc).Value, 70)
+                strItemNo = FormatFixedLenString(objLine.Cells(enumLineColumns.inteItem).Value, 12)
+                strDesc = FormatFixedLenString(objLine.Cells(enumLineColumns.inteItemDesc).Value, 70)
                 ' A unit of "0" prints blank; any other unit is prefixed with "U", so "2" prints
                 ' "U2".
                 If objLine.Cells(enumLineColumns.inteUnit).Value = "0" Then
-                    mstrUnit = FormatFixedLenString(" ", 12)
+                    strUnit = FormatFixedLenString(" ", 12)
                 Else
-                    mstrUnit = FormatFixedLenString("U" & objLine.Cells(enumLineColumns.inteUnit).Value, 12)
+                    strUnit = FormatFixedLenString("U" & objLine.Cells(enumLineColumns.inteUnit).Value, 12)
                 End If
-                mstrQty = FormatFixedLenString(objLine.Cells(enumLineColumns.inteQty).Value, 10)
+                strQty = FormatFixedLenString(objLine.Cells(enumLineColumns.inteQty).Value, 10)
 
-                objSettings.SetText(mstrItemNo, intPage, intX, sngY, intWidth, objSettings.objPDF.objFont.Height, "L")
-                objSettings.SetText(mstrDesc, intPage, intDX, sngY, intWidth1, objSettings.objPDF.objFont.Height, "L")
-                objSettings.SetText(mstrUnit, intPage, intDX1, sngY, intWidth2, objSettings.objPDF.objFont.Height, "L")
-                objSettings.SetText(mstrQty, intPage, intDX2, sngY, intWidth3, objSettings.objPDF.objFont.Height, "R")
+                objSettings.SetText(strItemNo, intPage, intX, sngY, intWidth, objSettings.objPDF.objFont.Height, "L")
+                objSettings.SetText(strDesc, intPage, intDX, sngY, intWidth1, objSettings.objPDF.objFont.Height, "L")
+                objSettings.SetText(strUnit, intPage, intDX1, sngY, intWidth2, objSettings.objPDF.objFont.Height, "L")
+                objSettings.SetText(strQty, intPage, intDX2, sngY, intWidth3, objSettings.objPDF.objFont.Height, "R")
 
                 sngX = objSettings.objPDF.sngPageLeftMargin
 

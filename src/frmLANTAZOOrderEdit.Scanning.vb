@@ -179,7 +179,7 @@ Partial Public Class frmLANTAZOOrderEdit
 
     End Sub
 
-    Private Sub EditQuantityToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditAllToolStripMenuItem.Click
+    Private Sub EditAllToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditAllToolStripMenuItem.Click
 
         Dim frmLine As frmLANTAZOOrderLine
         Dim objSelItem As clsLANTAZOSelItem
@@ -369,7 +369,7 @@ Partial Public Class frmLANTAZOOrderEdit
                                 pclsLANTAZOSelItem.Copy(pclsLANTAZOItem)
                                 pclsLANTAZOSelItem.strUnit = CStr(pintCodeUnit)
                                 pclsLANTAZOSelItem.strQty = CStr(pintQty)
-                                pclsLANTAZOSelItem.strPrice = CStr(0)
+                                pclsLANTAZOSelItem.strPrice = "0"
                                 pclsLANTAZOSelItem.CalculatePrice()
                                 pclsLANTAZOSelItem.strCR = ""
                                 mobjSelItems.Add(pclsLANTAZOSelItem)
@@ -499,7 +499,7 @@ Partial Public Class frmLANTAZOOrderEdit
                                 pclsLANTAZOSelItem.Copy(pclsLANTAZOItem)
                                 pclsLANTAZOSelItem.strUnit = CStr(pintCodeUnit)
                                 pclsLANTAZOSelItem.strQty = CStr(pintQty)
-                                pclsLANTAZOSelItem.strPrice = CStr(0)
+                                pclsLANTAZOSelItem.strPrice = "0"
                                 pclsLANTAZOSelItem.strCR = ""
                                 mobjSelItems.Add(pclsLANTAZOSelItem)
                             Else
@@ -527,14 +527,12 @@ Partial Public Class frmLANTAZOOrderEdit
 
         Dim pstrBarcode As String
         Dim pstrSymbol As String
-        Dim pstrItemNum As String
-        Dim pblnItem As Boolean
+        Dim pstrPrefix As String
 
         Try
             pstrBarcode = ""
             pstrSymbol = ""
-            pstrItemNum = ""
-            pblnItem = False
+            pstrPrefix = ""
 
             pstrBarcode = mclsBarCodes.barCodes(pintIndex).barcode
             pstrSymbol = mclsBarCodes.barCodes(pintIndex).readableSymbology
@@ -542,8 +540,8 @@ Partial Public Class frmLANTAZOOrderEdit
             Select Case pstrSymbol.ToUpper
                 Case = "CODE 39"
                     'verify code39 is an item number and not a Q, U or space
-                    pstrItemNum = pstrBarcode.Substring(0, 1)
-                    Select Case pstrItemNum
+                    pstrPrefix = pstrBarcode.Substring(0, 1)
+                    Select Case pstrPrefix
                         Case = "Q"
                             Return False
                         Case = "U"

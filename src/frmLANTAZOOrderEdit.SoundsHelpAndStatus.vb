@@ -211,7 +211,7 @@ Partial Public Class frmLANTAZOOrderEdit
         Try
             Dim intBatteryLife As Integer
 
-            intBatteryLife = CInt(CheckBatteryPercent())
+            intBatteryLife = CheckBatteryPercent()
             ' Bands: below 0 means no battery and hides both controls, 0 to 19 shows red, and 20
             ' to 99 shows green. For example, 19 gives red "Battery: 19%" and 20 gives green
             ' "Battery: 20%".
@@ -271,8 +271,6 @@ Partial Public Class frmLANTAZOOrderEdit
     End Sub
 
     Private Sub strMessageBox(ByVal pstrMessage As String, Optional ByVal pintColor As Integer = 0)
-        Dim pclrColor As System.Drawing.Color = System.Drawing.Color.Black
-
         ' Blank text returns before the label is touched or any box is shown. Otherwise the text
         ' goes to both the label and a modal MsgBox, and pintColor only picks the "Error" or
         ' "Message" caption.

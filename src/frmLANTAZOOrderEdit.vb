@@ -2,8 +2,6 @@ Option Explicit On
 Imports System.Runtime.InteropServices
 Imports System.ComponentModel
 Imports Opticon
-Imports Opticon.csp2.net
-Imports C1.C1Pdf
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmLANTAZOOrderEdit

@@ -45,10 +45,10 @@ Public Class frmLANTAZOPrintLabels
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
         Try
             ' The path is joined without a separator, so strInstallPath must end with a backslash.
-            Dim pstrHelpFile As String = objSettings.strInstallPath & "LANTAZOHelp\LANTAZOPrintLabels.pdf"
-            If System.IO.File.Exists(pstrHelpFile) Then
+            Dim strHelpFile As String = objSettings.strInstallPath & "LANTAZOHelp\LANTAZOPrintLabels.pdf"
+            If System.IO.File.Exists(strHelpFile) Then
                 ' The PDF opens in whichever program Windows has associated with it.
-                Process.Start(pstrHelpFile)
+                Process.Start(strHelpFile)
             Else
                 ' Thrown so the missing-file case is reported through the same catch path as other
                 ' errors.
@@ -98,7 +98,6 @@ Public Class frmLANTAZOPrintLabels
     ''' whose title comes from gstrAppName.
     ''' </summary>
     Private Sub strMessageBox(ByVal pstrMessage As String, Optional ByVal pintColor As Integer = 0)
-        Dim pcolor As Color = Color.Black
         If pstrMessage.Trim.Length = 0 Then
             Exit Sub
         End If
