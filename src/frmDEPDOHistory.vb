@@ -305,11 +305,6 @@ Public Class frmDEPDOHistory
                     Throw New Exception("Invalid item, double click on a valid item to select it")
                 End If
 
-                Dim intRowIndex As Integer
-                Dim objItem As clsLANTAZOItem
-                objItem = New clsLANTAZOItem
-
-                intRowIndex = ht.RowIndex
                 Dim strItemNum As String = dgItems.Rows(ht.RowIndex).Cells("ItemNo").Value
                 Call AddItemLine(strItemNum)
             End If

@@ -934,8 +934,6 @@ ExitExport:
 
     Private Function LoadCusts(Optional ByVal pblnDisplayMessage As Boolean = True) As Boolean
         Try
-            Dim objNewCust As New clsLANTAZOCustomers
-
             strMessage("Downloading file... please wait.")
             btnCustUpdate.Cursor = Cursors.WaitCursor
 

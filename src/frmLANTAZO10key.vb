@@ -146,7 +146,6 @@ Public Class frmLANTAZO10key
     ''' </summary>
     Private Sub ProcessKeyDown(ByVal pKey As Keys)
         Try
-            Dim strItem As String = frmParent.txtItemNo.Text.Trim
             Dim strQty As String = frmParent.txtQty.Text
 
             Select Case pKey

@@ -108,7 +108,6 @@ Partial Public Class frmLANTAZOOrderEdit
             ' aryFi is used only to skip an empty folder; the loop reads the folder again.
             Dim aryFi As FileInfo() = di.GetFiles("*.*")
             Dim fi As FileInfo
-            Dim intCount As Integer = 0
             Dim dt As DataTable = New DataTable
             Dim dr As DataRow
 
@@ -139,7 +138,6 @@ Partial Public Class frmLANTAZOOrderEdit
                                 dr.Item("Name") = fi.Name
                                 dr.Item("Created") = fi.LastWriteTime
                                 dt.Rows.Add(dr)
-                                intCount += 1
                             End If
                         End If
                     Next
@@ -403,10 +401,8 @@ Partial Public Class frmLANTAZOOrderEdit
     Private Sub txtItemNo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtItemNo.KeyDown
         Try
 
-            Dim strItem As String
             Dim strQty As String
 
-            strItem = txtItemNo.Text.Trim
             strQty = txtQty.Text
 
             Select Case (e.KeyCode)
@@ -506,7 +502,6 @@ Partial Public Class frmLANTAZOOrderEdit
 
             strText = txtItemNo.Text.Trim
             strFieldName = "Item/UPC Number"
-            intMaxLength = 15
             intMaxLength = 13
 
             Select Case e.KeyChar
@@ -750,12 +745,6 @@ Partial Public Class frmLANTAZOOrderEdit
 
     Private Sub txtQty_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtQty.KeyDown
         Try
-
-            Dim strItem As String
-            Dim strQty As String
-
-            strItem = txtItemNo.Text
-            strQty = Me.txtQty.Text.Trim
 
             'If the screen is being loaded for the first time (from scratch), it is not marked as changed...
             If mblnLoading = False Then mblnChanged = True
